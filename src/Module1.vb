@@ -120,6 +120,27 @@ err_:
 err_:
         MsgBox("MathModule3:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Function
+    Public GaussNumArray() As Double
+    ''' <summary>
+    ''' Fills GaussNumArray(1 .. count) with normally distributed numbers of the given mean and
+    ''' standard deviation (Box-Muller); element 0 is not used.
+    ''' </summary>
+    Public Sub GaussNumDist(mean As Double, sd As Double, count As Integer)
+        Static generator As New Random
+        Dim i As Integer
+        Dim u1, u2 As Double
+        On Error GoTo err_
+        ReDim GaussNumArray(count)
+        For i = 1 To count
+            ' 1 - NextDouble lies in (0, 1], so the logarithm stays finite.
+            u1 = 1.0 - generator.NextDouble()
+            u2 = generator.NextDouble()
+            GaussNumArray(i) = mean + sd * Math.Sqrt(-2.0 * Math.Log(u1)) * Math.Cos(2.0 * Math.PI * u2)
+        Next
+        Exit Sub
+err_:
+        MsgBox("MathModule3:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
+    End Sub
     Public Sub convertToZScores(ByRef x() As Double)
         Dim ss As Single
         Dim total As Single

@@ -503,6 +503,7 @@ err_Renamed:
                     .UseShellExecute = True
                     .ErrorDialog = True
                 End With
+                myprocess.Start()
             End If
         End If
         Exit Sub

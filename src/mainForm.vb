@@ -272,7 +272,7 @@ err_:
 
         ' Max Instructions trap
         If evaluationCopy Then
-            If UBound(pCodes) > maxRecord Then
+            If UBound(pCodes) + 1 > maxRecord Then
                 MsgBox("Evaluation copy has restriction on max number (" & maxRecord & ") of instructions")
                 Exit Sub
             End If
@@ -679,7 +679,7 @@ err_:
 
         'select all discrete variables
         For i = 0 To UBound(aFunctions)
-            If aFunctions(i).a = 2 Then
+            If aFunctions(i).functionType = 2 Then
                 If psv.discreteIndices(0) = -1 Then
                     psv.discreteIndices(0) = i
                 Else
