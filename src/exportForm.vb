@@ -543,7 +543,7 @@ err_:
             p = New Process
             With p.StartInfo
                 .FileName = "notepad.exe"
-                .Arguments = outFileName
+                .Arguments = """" & outFileName & """"
                 .CreateNoWindow = False
                 .WindowStyle = System.Diagnostics.ProcessWindowStyle.Normal
                 .UseShellExecute = True

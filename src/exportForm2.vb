@@ -11,7 +11,7 @@ Public Class exportForm2
     End Sub
 
     Private Sub exportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim exportDirInfo As IO.DirectoryInfo = New System.IO.DirectoryInfo(exportPath)
+        Dim exportDirInfo As IO.DirectoryInfo
 
         On Error GoTo err_Renamed
 
@@ -20,6 +20,7 @@ Public Class exportForm2
         ' An empty or missing export folder falls back to the export folder under the startup
         ' path.
         If Len(exportPath) = 0 Then exportPath = Application.StartupPath & "\export"
+        exportDirInfo = New System.IO.DirectoryInfo(exportPath)
         If Not exportDirInfo.Exists Then exportPath = Application.StartupPath & "\export"
         pathText.Text = exportPath
         ' resizeForm then runs whenever currentZoomSize is anything other than 1.
@@ -497,7 +498,7 @@ err_Renamed:
                 myProcessInfo = myprocess.StartInfo
                 With myProcessInfo
                     .FileName = "notepad.exe"
-                    .Arguments = outFileName
+                    .Arguments = """" & outFileName & """"
                     .CreateNoWindow = False
                     .WindowStyle = ProcessWindowStyle.Normal
                     .UseShellExecute = True

@@ -127,6 +127,14 @@ Module Harness
         Return Screens.mainForm
     End Function
 
+    ''' <summary>Chooses the shipped example, imports and simulates it.</summary>
+    Friend Function SimulateExample() As SimSim.simulateForm
+        Screens.mainForm.inFileNameText.Text = Example()
+        Screens.mainForm.readFileButton.PerformClick()
+        Screens.mainForm.simulateButton.PerformClick()
+        Return Screens.simulateForm
+    End Function
+
     ''' <summary>Imports the model, simulates it and returns the simulate screen.</summary>
     Friend Function Simulate(ParamArray lines() As String) As SimSim.simulateForm
         Import(lines).simulateButton.PerformClick()
@@ -146,7 +154,7 @@ Module Harness
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(folder)
         Dim record = IO.Path.Combine(folder, "opened.txt")
-        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" > " & record & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notepad.exe"), "#!/bin/sh" & vbLf & "printf '%s' ""$*"" > " & record & vbLf)
         Process.Start("chmod", "+x " & folder & "/notepad.exe").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
         Return record
