@@ -127,11 +127,16 @@ Module Harness
         Return Screens.mainForm
     End Function
 
-    ''' <summary>Chooses the shipped example, imports and simulates it.</summary>
-    Friend Function SimulateExample() As SimSim.simulateForm
+    ''' <summary>Chooses the shipped example on the main screen and imports it.</summary>
+    Friend Function ImportExample() As SimSim.mainForm
         Screens.mainForm.inFileNameText.Text = Example()
         Screens.mainForm.readFileButton.PerformClick()
-        Screens.mainForm.simulateButton.PerformClick()
+        Return Screens.mainForm
+    End Function
+
+    ''' <summary>Chooses the shipped example, imports and simulates it.</summary>
+    Friend Function SimulateExample() As SimSim.simulateForm
+        ImportExample().simulateButton.PerformClick()
         Return Screens.simulateForm
     End Function
 

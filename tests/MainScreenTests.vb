@@ -22,9 +22,7 @@ Public Class MainScreenTests
     <Fact>
     Public Sub ImportShowsInitialValuesAndDiscreteEvents()
         If RunInChild(Me) Then Return
-        Dim main = Screens.mainForm
-        main.inFileNameText.Text = Example()
-        main.readFileButton.PerformClick()
+        Dim main = ImportExample()
 
         Assert.Equal("#Loaded lines: 11", main.loadedLabel.Text)
         Assert.Equal({"POP", "100"}, main.ivaluePanel.Controls.Cast(Of Control).Select(Function(c) c.Text).ToArray())
@@ -65,9 +63,7 @@ Public Class MainScreenTests
     <Fact>
     Public Sub SelectInputFileStartsInExamplesAndClearsTheModel()
         If RunInChild(Me) Then Return
-        Dim main = Screens.mainForm
-        main.inFileNameText.Text = Example()
-        main.readFileButton.PerformClick()
+        Dim main = ImportExample()
         Answers.Enqueue(Example)
         main.browseButton.PerformClick()
 
@@ -92,9 +88,7 @@ Public Class MainScreenTests
     <Fact>
     Public Sub SimulateTakesEditedInitialValuesAndChosenEvents()
         If RunInChild(Me) Then Return
-        Dim main = Screens.mainForm
-        main.inFileNameText.Text = Example()
-        main.readFileButton.PerformClick()
+        Dim main = ImportExample()
         Dim initial = main.ivaluePanel.Controls.OfType(Of TextBox).Single()
         initial.Text = "fifty"
         main.simulateButton.PerformClick()
