@@ -173,7 +173,7 @@ err_:
         End If
         fileclader = OpenFileDialog1.FileName
         isrtfFile = InStrRev(fileclader, ".")  ' test file extension
-        Dim Strs() As String = Split(fileclader, "\")
+        Dim Strs() As String = Split(IO.Path.GetFileName(fileclader), "\")
         Dim fileName As String = Strs(UBound(Strs))
         ' The extension comes from the last dot of the file name only, so a dot in a folder name
         ' is ignored. For example, "run.1.csv" gives name "run.1" and extension "csv". With no

@@ -161,7 +161,7 @@ err_Renamed:
         ' Splits at the last dot of the file-name part only, so "run.1.rtf" gives name "run.1" and
         ' extension "rtf". Dots in folder names are ignored.
         dotPos = InStrRev(fileName, ".")
-        strArray = Split(fileName, "\")
+        strArray = Split(IO.Path.GetFileName(fileName), "\")
         baseFileName = strArray(UBound(strArray))
         dotPos = InStrRev(baseFileName, ".")
         If dotPos > 0 Then

@@ -189,7 +189,7 @@ err_:
         Dim pr As New Process
         With pr.StartInfo
             .FileName = "notepad.exe"
-            .Arguments = inFileNameText.Text
+            .Arguments = """" & inFileNameText.Text & """"
             .CreateNoWindow = False
             .WindowStyle = ProcessWindowStyle.Normal
             .UseShellExecute = True

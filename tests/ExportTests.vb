@@ -80,6 +80,26 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub SelectExportChoosesAnExportToOverwrite()
+        If RunInChild(Me) Then Return
+        Dim export = openExport("chosen.csv")
+        export.extensionText.Text = "csv"
+        export.exportButton.PerformClick()
+        export.exportFN.Text = "other"
+        export.extensionText.Text = "txt"
+        ' Chosen by name in the dialog, which opens in the export folder.
+        Answers.Enqueue("chosen.csv")
+        export.selectExportButton.PerformClick()
+        Assert.Equal({"chosen", "csv"}, {export.exportFN.Text, export.extensionText.Text})
+
+        Answers.Enqueue("Yes")
+        export.delimiterCombo.SelectedIndex = 2
+        export.exportButton.PerformClick()
+        Assert.Equal({"File already existed. Overwrite ? ", "Export finished."}, Messages.Skip(Messages.Count - 2))
+        Assert.Contains("0         100 10 3.5 0", exported("chosen.csv"))
+    End Sub
+
+    <Fact>
     Public Sub ReadOutputOpensTheTextExportInNotepad()
         If RunInChild(Me) Then Return
         Dim record = RecordingNotepad()

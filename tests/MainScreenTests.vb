@@ -80,9 +80,12 @@ Public Class MainScreenTests
         Screens.mainForm.readInButton.PerformClick()
         Assert.Equal("No input data file on the left selected.", Messages.Last)
 
-        Screens.mainForm.inFileNameText.Text = Example()
+        ' Chosen by name in the dialog, which opens in the examples folder.
+        Answers.Enqueue("population.txt")
+        Screens.mainForm.browseButton.PerformClick()
         Screens.mainForm.readInButton.PerformClick()
-        Assert.Equal(Example, Opened(record))
+        Assert.EndsWith("\examples/population.txt", Screens.mainForm.inFileNameText.Text)
+        Assert.Equal(Screens.mainForm.inFileNameText.Text, Opened(record))
     End Sub
 
     <Fact>

@@ -97,5 +97,14 @@ Public Class PlotTests
         Assert.StartsWith("{\rtf1", rtf)
         Assert.Contains("{\b\cf4 IMMIGRANTS 0 TO 20\par }", rtf)
         Assert.DoesNotContain("POP 100 TO", rtf)
+
+        ' Select Export takes the chosen file's name, and Export overwrites it after asking.
+        export.exportFN.Text = "other"
+        Answers.Enqueue("plot.rtf")
+        export.selectExportButton.PerformClick()
+        Assert.Equal("plot", export.exportFN.Text)
+        Answers.Enqueue("Yes")
+        export.exportButton.PerformClick()
+        Assert.Equal({"File already existed. Overwrite ? ", "Export finished."}, Messages.Skip(Messages.Count - 2))
     End Sub
 End Class
