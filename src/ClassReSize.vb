@@ -121,6 +121,8 @@ Public Class ClassReSize
             bmp = New Bitmap(controlObject.Width, controlObject.Height)
             Dim h As Graphics = Graphics.FromImage(bmp)
             h.DrawImage(bmp2, 0, 0, bmp.Width + 1, bmp.Height + 1)
+            h.Dispose()
+            bmp2.Dispose()
             px.Image = bmp
         Catch ex As Exception
 
@@ -184,8 +186,7 @@ Public Class ClassReSize
         For i = 0 To tempF.Controls.Count - 1
             tempF.Controls(i).Width = CInt(originalSizes(0).widths(i) * currentZoomSize)
             tempF.Controls(i).Height = CInt(originalSizes(0).heights(i) * currentZoomSize)
-            ' Mode 0 takes the base size from entry 0's fontSize, which recordOriginalSizes never
-            ' sets, so it is 0 and the smallest size band applies.
+            ' Mode 0 takes the base size from entry 0's fontSize, the frame's own font size.
             tempF.Controls(i).Font = getChangeFont(My.Forms.topForm.Controls(i).Font, 0, 0, 0)
             tempF.Controls(i).Left = CInt(originalSizes(0).lefts(i) * currentZoomSize)
             tempF.Controls(i).Top = CInt(originalSizes(0).tops(i) * currentZoomSize)
@@ -393,10 +394,12 @@ Public Class ClassReSize
         originalSizes(0).height = tF.Height
         originalSizes(0).left = tF.Left
         originalSizes(0).top = tF.Top
+        originalSizes(0).fontSize = tF.Font.Size
         ReDim originalSizes(0).widths(tF.Controls.Count - 1)
         ReDim originalSizes(0).heights(tF.Controls.Count - 1)
         ReDim originalSizes(0).lefts(tF.Controls.Count - 1)
         ReDim originalSizes(0).tops(tF.Controls.Count - 1)
+        ReDim originalSizes(0).subControls(0)
 
         Dim i As Integer, j As Integer
         For i = 0 To tF.Controls.Count - 1
@@ -467,6 +470,7 @@ Public Class ClassReSize
                                 End If
 
                             Next
+                            tempForm.Dispose()
                             tempForm = Nothing
                         End If 'end of check to skip topForm
 
@@ -476,7 +480,7 @@ Public Class ClassReSize
                 Catch
                     ' A form that fails to construct or record shows its name, and the loop moves
                     ' on to the next type.
-                    MsgBox(t.Name, " " & j)
+                    MsgBox(t.Name & " " & j)
                 End Try
             End If
         Next

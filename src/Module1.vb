@@ -142,11 +142,11 @@ err_:
         MsgBox("MathModule3:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
     Public Sub convertToZScores(ByRef x() As Double)
-        Dim ss As Single
-        Dim total As Single
+        Dim ss As Double
+        Dim total As Double
         Dim count As Integer
-        Dim ave As Single = 0
-        Dim std As Single
+        Dim ave As Double = 0
+        Dim std As Double
         Dim numValues As Integer
         On Error GoTo err_
 
@@ -158,7 +158,7 @@ err_:
         For count = 0 To UBound(x)
             ss += (x(count) - ave) * (x(count) - ave)
         Next
-        std = Math.Sqrt(ss / (numValues - 1))
+        If numValues > 1 Then std = Math.Sqrt(ss / (numValues - 1))
         For count = 0 To UBound(x)
 
             If std = 0 Then

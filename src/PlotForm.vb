@@ -104,8 +104,12 @@ Public Class plotForm
         End If
 
         If bit.Width <> irtGraph.Width Then
+            g.Dispose()
             bit = New Bitmap(irtGraph.Width, irtGraph.Height)
             g = Graphics.FromImage(bit)
+            psv.g = g
+            psv.plotHeight = irtGraph.Height - 2 * psv.topMargin
+            psv.plotStart = irtGraph.Height - psv.topMargin
         End If
         g.Clear(Color.WhiteSmoke)
         Call plotGraph()

@@ -25,18 +25,18 @@ Public Class changeBoundaryForm
             MsgBox("Non numeric Input detected.")
             Exit Sub
         End If
-        If Val(upperBoundText.Text) < psv.upperBound Then
+        If CDbl(upperBoundText.Text) < psv.upperBound Then
             MsgBox("New UpperBound cannot be lower than existing one   .")
             Exit Sub
         End If
-        If Val(lowerBoundText.Text) > psv.lowerBound Then
+        If CDbl(lowerBoundText.Text) > psv.lowerBound Then
             MsgBox("New LowerBound cannot be Higher than existing one   .")
             Exit Sub
         End If
         ' Bounds are written only after every check passes, so a rejected entry leaves the old
         ' bounds untouched.
-        psv.upperBound = Val(upperBoundText.Text)
-        psv.lowerBound = Val(lowerBoundText.Text)
+        psv.upperBound = CDbl(upperBoundText.Text)
+        psv.lowerBound = CDbl(lowerBoundText.Text)
         psv.replot = True
         Me.Close()
     End Sub

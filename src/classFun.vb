@@ -58,6 +58,7 @@ Public Class ClassFun
                 ReDim Preserve internalRate1s(UBound(internalRate1s) + 1)
                 internalLevel1s(UBound(internalLevel1s)) = New ClassVar.variableType(1, "IL1-" + currentMemberNumber.ToString, False, 99999, 99999)
                 internalRate1s(UBound(internalLevel1s)) = New ClassVar.variableType(0, "IR1-" + currentMemberNumber.ToString, False, 99999, 99999)
+                internalLevel1s(UBound(internalLevel1s)).currentValue = initValue
             End If
 
             If orderLevel > 1 Then
@@ -73,6 +74,7 @@ Public Class ClassFun
                     ReDim Preserve internalRate2s(UBound(internalRate2s) + 1)
                     internalLevel2s(UBound(internalLevel2s)) = New ClassVar.variableType(1, "IL2-" + currentMemberNumber.ToString, False, 99999, 99999)
                     internalRate2s(UBound(internalLevel2s)) = New ClassVar.variableType(0, "IR2-" + currentMemberNumber.ToString, False, 99999, 99999)
+                    internalLevel2s(UBound(internalLevel2s)).currentValue = initValue
                 End If
 
             End If
@@ -90,6 +92,7 @@ Public Class ClassFun
                     ReDim Preserve internalRate3s(UBound(internalRate3s) + 1)
                     internalLevel3s(UBound(internalLevel3s)) = New ClassVar.variableType(1, "IL3-" + currentMemberNumber.ToString, False, 99999, 99999)
                     internalRate3s(UBound(internalLevel3s)) = New ClassVar.variableType(0, "IR3-" + currentMemberNumber.ToString, False, 99999, 99999)
+                    internalLevel3s(UBound(internalLevel3s)).currentValue = initValue
                 End If
             End If
 
@@ -351,11 +354,11 @@ err0:
                     memberUBound += 1
                     ' Three stages each take delay / 3, and newMember gets input * delay / 3 as
                     ' the starting level. Example: input 9 and delay 6 give a stage time of 2 and
-                    ' a level of 18.
+                    ' a level of 18, so each stage starts out passing on 18 / 2 = 9, the input.
                     newMember(Val(strings(0)) * (Val(strings(1)) / 3), 3)
-                    internalRate1s(currentMemberNumber).currentValue = Val(strings(0)) / 3
-                    internalRate2s(currentMemberNumber).currentValue = Val(strings(0)) / 3
-                    internalRate3s(currentMemberNumber).currentValue = Val(strings(0)) / 3
+                    internalRate1s(currentMemberNumber).currentValue = Val(strings(0))
+                    internalRate2s(currentMemberNumber).currentValue = Val(strings(0))
+                    internalRate3s(currentMemberNumber).currentValue = Val(strings(0))
                     internalLevel1s(currentMemberNumber).previousValue = internalLevel1s(currentMemberNumber).currentValue
                     internalLevel2s(currentMemberNumber).previousValue = internalLevel2s(currentMemberNumber).currentValue
                     internalLevel3s(currentMemberNumber).previousValue = internalLevel3s(currentMemberNumber).currentValue

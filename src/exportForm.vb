@@ -172,6 +172,7 @@ err_:
             Exit Sub
         End If
         fileclader = OpenFileDialog1.FileName
+        pathText.Text = IO.Path.GetDirectoryName(fileclader)
         isrtfFile = InStrRev(fileclader, ".")  ' test file extension
         Dim Strs() As String = Split(IO.Path.GetFileName(fileclader), "\")
         Dim fileName As String = Strs(UBound(Strs))
@@ -248,7 +249,9 @@ err_:
             filewriter.WriteLine(includeHeading)
         End If
         If inCludeCheck.Checked = True Then
-            filewriter.WriteLine(headingText.Text & ", " & plotDataCombo.SelectedItem & ",   Date: " & dt.ToString(formatString))
+            temp1 = headingText.Text
+            If graphCheck.Checked = True Then temp1 = Replace(Replace(Replace(temp1, "\", "\\"), "{", "\{"), "}", "\}")
+            filewriter.WriteLine(temp1 & ", " & plotDataCombo.SelectedItem & ",   Date: " & dt.ToString(formatString))
             If graphCheck.Checked = True Then
                 filewriter.WriteLine("\par ")
             End If
@@ -318,9 +321,7 @@ err_:
             Next
         Else
             For j = 0 To UBound(printVariables)
-                If j > 0 Then
-                    temp1 = temp1 & delimiterCharacter
-                End If
+                temp1 = temp1 & delimiterCharacter
                 temp1 = temp1 & printVariables(j).variableName
             Next
         End If
@@ -346,9 +347,7 @@ err_:
                     If delimiterCombo.SelectedIndex = 3 Then
                         temp1 = temp1 & padString(numString, Val(spaceWidthCombo.SelectedItem))
                     Else
-                        If j > 0 Then
-                            temp1 = temp1 & delimiterCharacter
-                        End If
+                        temp1 = temp1 & delimiterCharacter
                         temp1 = temp1 & numString
                     End If
 
@@ -371,9 +370,7 @@ err_:
                     If delimiterCombo.SelectedIndex = 3 Then
                         temp1 = temp1 & padString(numString, Val(spaceWidthCombo.SelectedItem))
                     Else
-                        If j > 0 Then
-                            temp1 = temp1 & delimiterCharacter
-                        End If
+                        temp1 = temp1 & delimiterCharacter
                         temp1 = temp1 & numString
                     End If
                 Next
@@ -397,6 +394,7 @@ err_:
         Exit Sub
 err_:
 888:
+        If Not IsNothing(filewriter) Then filewriter.Close()
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
@@ -485,6 +483,7 @@ err_:
 err_:
 888:
         MsgBox("IRTGraphModule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
+        psv.totalNumPlotted = psv.totalNumPlotted + psv.plotsPerPage
     End Sub
 
     Function includeHeading() As String

@@ -158,6 +158,7 @@ err_Renamed:
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return
 
         fileName = OpenFileDialog1.FileName
+        pathText.Text = IO.Path.GetDirectoryName(fileName)
         ' Splits at the last dot of the file-name part only, so "run.1.rtf" gives name "run.1" and
         ' extension "rtf". Dots in folder names are ignored.
         dotPos = InStrRev(fileName, ".")
@@ -225,7 +226,9 @@ err_Renamed:
         If graphCheck.Checked Then _
             filewriter.WriteLine(includeHeading())
         If inCludeCheck.Checked Then
-            filewriter.WriteLine(headingText.Text & ", " & plotDataCombo.SelectedItem & _
+            rowString = headingText.Text
+            If graphCheck.Checked Then rowString = Replace(Replace(Replace(rowString, "\", "\\"), "{", "\{"), "}", "\}")
+            filewriter.WriteLine(rowString & ", " & plotDataCombo.SelectedItem & _
                                         ",   Date: " & tNow.ToString(dateFormat))
             ' RTF ignores plain newlines, so the heading line needs an explicit paragraph break.
             If graphCheck.Checked Then filewriter.WriteLine("\par ")
@@ -286,7 +289,7 @@ err_Renamed:
             Next
         Else
             For vCount = 0 To UBound(printVariables)
-                If vCount > 0 Then rowString = rowString & delimiterString
+                rowString = rowString & delimiterString
                 rowString = rowString & printVariables(vCount).variableName
             Next
         End If
@@ -311,7 +314,7 @@ err_Renamed:
                     If delimiterCombo.SelectedIndex = 3 Then
                         rowString = rowString & padString(s, Val(spaceWidthCombo.SelectedItem))
                     Else
-                        If vCount > 0 Then rowString = rowString & delimiterString
+                        rowString = rowString & delimiterString
                         rowString = rowString & s
                     End If
                 Next
@@ -332,7 +335,7 @@ err_Renamed:
                     If delimiterCombo.SelectedIndex = 3 Then
                         rowString = rowString & padString(s, Val(spaceWidthCombo.SelectedItem))
                     Else
-                        If vCount > 0 Then rowString = rowString & delimiterString
+                        rowString = rowString & delimiterString
                         rowString = rowString & s
                     End If
                 Next
@@ -352,6 +355,7 @@ err_Renamed:
         exportPath = pathText.Text
         Exit Sub
 err_Renamed:
+        If Not IsNothing(filewriter) Then filewriter.Close()
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 

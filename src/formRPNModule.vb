@@ -188,12 +188,13 @@ ReStart:
                 Else                                'convert aa, .aa etc.
                     ' Test whether the token is a boolean
                     If isTable(tokenExpression(i), indexBoolean) Then
-                        ' A table token ends evaluation. The lookup input is the variable in token
-                        ' 2, which for a formula of the form tbl(x) is x, and the table value is
-                        ' returned at once as the whole result.
-                        tempVar = findVariable(tokenExpression(2))
+                        ' The lookup input is the variable inside the table's brackets, two tokens
+                        ' on. The call tbl(x) becomes NEG(-value), which the rest of the formula
+                        ' evaluates like any function call.
+                        tempVar = findVariable(tokenExpression(i + 2))
                         bvalue = getValueFromTable(indexBoolean, tempVar.currentValue)
-                        Return bvalue
+                        tokenExpression(i) = "NEG"
+                        tokenExpression(i + 2) = -bvalue
                     Else
                         ' Only a leading "-" is stripped here. The value is negated once the
                         ' variable has been resolved.
@@ -409,8 +410,10 @@ Err_Renamed:
         If operatorName = "%" Then Return 2
         If operatorName = "+" Or operatorName = "-" Then Return 1                   'Sin(33.2+3) last tokenlist item
         If operatorName = "(" Or operatorName = ")" Then Return 9
-        ' Function names and COMMA fall through to 99. The first binary operator met after a
-        ' function's closing bracket therefore pops the function to the output.
+        ' COMMA ranks lowest, so it pops the pending operators of the argument before it.
+        If operatorName = "COMMA" Then Return 0
+        ' Function names fall through to 99. The first binary operator met after a function's
+        ' closing bracket therefore pops the function to the output.
         Return 99
     End Function
     ''' <summary>

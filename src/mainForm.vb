@@ -253,7 +253,7 @@ err_:
 
 
                     If Mid(codeLine, Len(codeLine)) = "_" Then
-                        codeLine = Replace(codeLine, "_", " ")
+                        codeLine = Mid(codeLine, 1, Len(codeLine) - 1) & " "
                         isContLine = True
                     Else
                         isContLine = False
@@ -774,7 +774,7 @@ err_:
                 End If
 
                 ilVal = Val(ivalueTexts(x).Text)
-                If UCase(variables(psv.initIndices(x)).variableName) = "SIMRUNS" Then
+                If UCase(variables(psv.initIndices(x)).variableName) = "SIMSTEPS" Then
                     If ilVal > yearCombo.Items.Count Then
                         MsgBox("Max sim runs: " & yearCombo.Items.Count & vbCrLf & _
                                "You can change the value of DT instead.")

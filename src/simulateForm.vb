@@ -29,7 +29,7 @@ Public Class simulateForm
         spaceWidthCombo.SelectedIndex = psv.spaceWidthSelectedIndex
 
         ' Runs the simulation at once so the list is filled on opening.
-        simulateButton.PerformClick()
+        simulateButton_Click(simulateButton, EventArgs.Empty)
 
         Exit Sub
 

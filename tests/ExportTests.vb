@@ -23,7 +23,7 @@ Public Class ExportTests
         ' The heading is the input file's name after its last backslash.
         Assert.EndsWith("population.txt", export.headingText.Text)
         Assert.StartsWith(export.headingText.Text & ", RawScore,   Date: ", lines(0))
-        Assert.Equal({"Initial Conditions: POP = 100", "Discrete Events: IMMIGRANTS = BEAT(20, 5, 5)", "Time      POP,BIRTHS,DEATHS,IMMIGRANTS", "0         100,10,3.5,0"}, lines.Skip(1).Take(4))
+        Assert.Equal({"Initial Conditions: POP = 100", "Discrete Events: IMMIGRANTS = BEAT(20, 5, 5)", "Time      ,POP,BIRTHS,DEATHS,IMMIGRANTS", "0         ,100,10,3.5,0"}, lines.Skip(1).Take(4))
         Assert.Equal(25, lines.Length)
 
         ' Another layout into the same file asks first; No leaves the file as it was.
@@ -35,7 +35,7 @@ Public Class ExportTests
         Assert.Equal(25, exported("data.txt").Length)
         Answers.Enqueue("Yes")
         export.exportButton.PerformClick()
-        Assert.Equal("0         100" & vbTab & "10" & vbTab & "3.5" & vbTab & "0", exported("data.txt")(1))
+        Assert.Equal("0         " & vbTab & "100" & vbTab & "10" & vbTab & "3.5" & vbTab & "0", exported("data.txt")(1))
 
         ' Padded columns of Z-scores: IMMIGRANTS is 20 at four steps of 21 and 0 elsewhere.
         Answers.Enqueue("Yes")
@@ -96,7 +96,7 @@ Public Class ExportTests
         export.delimiterCombo.SelectedIndex = 2
         export.exportButton.PerformClick()
         Assert.Equal({"File already existed. Overwrite ? ", "Export finished."}, Messages.Skip(Messages.Count - 2))
-        Assert.Contains("0         100 10 3.5 0", exported("chosen.csv"))
+        Assert.Contains("0          100 10 3.5 0", exported("chosen.csv"))
     End Sub
 
     <Fact>

@@ -106,6 +106,22 @@ Public Class MainScreenTests
     End Sub
 
     <Fact>
+    Public Sub EditedStepCountIsCheckedAndRun()
+        If RunInChild(Me) Then Return
+        Dim main = Import("CONS, DT=1", "IFUN, N=0", "LFUN, N=N.A+1", "PRINT, N")
+        Dim steps = main.ivaluePanel.Controls.OfType(Of TextBox).First()
+        Assert.Equal("SIMSTEPS", main.ivaluePanel.Controls(0).Text)
+        steps.Text = "700"
+        main.simulateButton.PerformClick()
+        Assert.Equal("Max sim runs: 650" & vbCrLf & "You can change the value of DT instead.", Messages.Last)
+
+        steps.Text = "5"
+        main.simulateButton.PerformClick()
+        Assert.Equal({"5", "5"}, Row(5))
+        Assert.Equal(7, Screens.simulateForm.Output.Items.Count)
+    End Sub
+
+    <Fact>
     Public Sub ExitEndsTheProgram()
         If RunInChild(Me, expectEnd:=True) Then Return
         Console.WriteLine("ENDING")

@@ -33,6 +33,7 @@ Public Class PlotTests
         ' The common scale runs from the lowest value of all print variables to the highest.
         Assert.Equal(0, SimSim.Module1.psv.lowerBound)
         Assert.Equal(326.21, Math.Round(SimSim.Module1.psv.upperBound, 2))
+        Dim lowest = pixelsOf(red).Max()
 
         plot.nextButton.PerformClick()
         Assert.NotEmpty(pixelsOf(Color.Black).Where(Function(y) y < 300))
@@ -40,6 +41,11 @@ Public Class PlotTests
         Assert.Equal("IMMIGRANTS 0 TO 20", plot.blackText.Text)
         Assert.False(plot.redText.Visible)
         Assert.False(plot.nextButton.Enabled)
+
+        ' After a zoom a page is drawn on the enlarged picture, down to its new baseline.
+        Screens.topForm.X12ToolStripMenuItem.PerformClick()
+        plot.topButton.PerformClick()
+        Assert.True(pixelsOf(red).Max() > lowest + 50)
     End Sub
 
     <Fact>
@@ -69,7 +75,7 @@ Public Class PlotTests
                 bounds.plotButton.PerformClick()
                 bounds.upperBoundText.Text = "300"
                 bounds.plotButton.PerformClick()
-                bounds.upperBoundText.Text = "700"
+                bounds.upperBoundText.Text = "1,000"
                 bounds.lowerBoundText.Text = "5"
                 bounds.plotButton.PerformClick()
                 bounds.lowerBoundText.Text = "-100"
@@ -78,7 +84,7 @@ Public Class PlotTests
         plot.changeBoundButton.PerformClick()
 
         Assert.Equal({"Non numeric Input detected.", "New UpperBound cannot be lower than existing one   .", "New LowerBound cannot be Higher than existing one   ."}, Messages.Skip(1))
-        Assert.Equal({700.0, -100.0}, {SimSim.Module1.psv.upperBound, SimSim.Module1.psv.lowerBound})
+        Assert.Equal({1000.0, -100.0}, {SimSim.Module1.psv.upperBound, SimSim.Module1.psv.lowerBound})
         Assert.True(pixelsOf(red).Min() > top + 100)
     End Sub
 
@@ -90,6 +96,7 @@ Public Class PlotTests
         Dim export = Screens.exportForm2
         IO.File.Delete(Application.StartupPath & "/export/plot.rtf")
         export.exportFN.Text = "plot"
+        export.delimiterCombo.SelectedIndex = 0
         export.exportButton.PerformClick()
 
         Assert.Equal("Export finished.", Messages.Last)
@@ -97,6 +104,8 @@ Public Class PlotTests
         Assert.StartsWith("{\rtf1", rtf)
         Assert.Contains("{\b\cf4 IMMIGRANTS 0 TO 20\par }", rtf)
         Assert.DoesNotContain("POP 100 TO", rtf)
+        Assert.Contains("Time      ,POP,BIRTHS,DEATHS,IMMIGRANTS", rtf)
+        Assert.Contains("0         ,100,10,3.5,0", rtf)
 
         ' Select Export takes the chosen file's name, and Export overwrites it after asking.
         export.exportFN.Text = "other"

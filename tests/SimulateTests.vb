@@ -47,8 +47,8 @@ Public Class SimulateTests
         If RunInChild(Me) Then Return
         Simulate("CONS, SIMSTEPS=1", "CONS, DT=1", "CONS, X=3",
                  "AFUN, P1=2+3*4", "AFUN, P2=2^3^2", "AFUN, P3=10-4-3", "AFUN, P4=7%2*3",
-                 "AFUN, P5=-X+10", "AFUN, P6=(1+2)*(X-5)", "PRINT, P1, P2, P3, P4, P5, P6")
-        Assert.Equal({"0", "14", "64", "3", "1", "7", "-6"}, Row(0))
+                 "AFUN, P5=-X+10", "AFUN, P6=(1+2)*(X-5)", "AFUN, P7=MAX(2+3, 4)", "PRINT, P1, P2, P3, P4, P5, P6, P7")
+        Assert.Equal({"0", "14", "64", "3", "1", "7", "-6", "5"}, Row(0))
     End Sub
 
     <Fact>
@@ -70,7 +70,7 @@ Public Class SimulateTests
     <Fact>
     Public Sub PreviousValuesLagOneStep()
         If RunInChild(Me) Then Return
-        Simulate("CONS, SIMSTEPS=3", "CONS, DT=1", "IFUN, N=0", "LFUN, N=N.A+1", "AFUN, PREV=N.A*10", "PRINT, N, PREV")
+        Simulate("CONS, SIMSTEPS=3", "CONS, DT=1", "IFUN, N_1=0", "LFUN, N_1=N_1.A _", "+1", "AFUN, PREV=N_1.A*10", "PRINT, N_1, PREV")
         Assert.Equal({"0", "0", ""}, Row(0))
         Assert.Equal({"1", "1", "0"}, Row(1))
         Assert.Equal({"3", "3", "20"}, Row(3))
@@ -81,8 +81,8 @@ Public Class SimulateTests
         If RunInChild(Me) Then Return
         Simulate("CONS, SIMSTEPS=1", "CONS, DT=1", "CONS, LOW=-5", "CONS, MID=5", "CONS, AT=10", "CONS, HIGH=30",
                  "TABLE, TBL, Y=X{0/1, 10/5, 20/6}",
-                 "AFUN, T1=TBL(LOW)", "AFUN, T2=TBL(MID)", "AFUN, T3=TBL(AT)", "AFUN, T4=TBL(HIGH)", "PRINT, T1, T2, T3, T4")
-        Assert.Equal({"0", "1", "3", "5", "6"}, Row(0))
+                 "AFUN, T1=TBL(LOW)", "AFUN, T2=TBL(MID)", "AFUN, T3=TBL(AT)", "AFUN, T4=TBL(HIGH)", "AFUN, T5=2*TBL(MID)+1", "PRINT, T1, T2, T3, T4, T5")
+        Assert.Equal({"0", "1", "3", "5", "6", "7"}, Row(0))
     End Sub
 
     <Fact>
@@ -90,7 +90,7 @@ Public Class SimulateTests
         If RunInChild(Me) Then Return
         Simulate("CONS, SIMSTEPS=6", "CONS, DT=1", "AFUN, IN=JUMP1(10,1)", "AFUN, B=BEAT(3, 2, 2)", "AFUN, S=SAMPLE(TIME, 3, 7)",
                  "AFUN, D1=DLEV1(IN, 2)", "AFUN, D3=DLEV3(IN, 3)", "AFUN, R1=DRATE1(IN, 2)", "AFUN, R3=DRATE3(IN, 3)",
-                 "PRINT, IN, B, S, D1, D3, R1, R3")
+                 "AFUN, K1=DLEV1(4, 2)", "AFUN, K3=DLEV3(4, 3)", "PRINT, IN, B, S, D1, D3, R1, R3, K1, K3")
         ' The input steps from 0 to 10 at time 2. DLEV1 and DLEV3 read its previous value, DRATE1
         ' and DRATE3 its current one; the third-order ones pass it on one stage a step.
         Dim expected = {
@@ -100,8 +100,9 @@ Public Class SimulateTests
             ({"10", "0", "3", "5", "0", "5", "0"}),
             ({"10", "3", "3", "7.5", "0", "7.5", "0"}),
             ({"10", "0", "3", "8.75", "10", "8.75", "10"})}
+        ' A second delay call in a model starts at its own input, steady at 4.
         For s = 0 To 5
-            Assert.Equal(expected(s), Row(s).Skip(1).ToArray())
+            Assert.Equal(expected(s).Concat({"4", "4"}), Row(s).Skip(1).ToArray())
         Next
     End Sub
 End Class
