@@ -70,6 +70,7 @@ Public Class SimulateTests
     <Fact>
     Public Sub PreviousValuesLagOneStep()
         If RunInChild(Me) Then Return
+        ' The level's formula goes on in a continuation line; its names keep their underscores.
         Simulate("CONS, SIMSTEPS=3", "CONS, DT=1", "IFUN, N_1=0", "LFUN, N_1=N_1.A _", "+1", "AFUN, PREV=N_1.A*10", "PRINT, N_1, PREV")
         Assert.Equal({"0", "0", ""}, Row(0))
         Assert.Equal({"1", "1", "0"}, Row(1))
