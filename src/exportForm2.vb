@@ -402,7 +402,7 @@ err_Renamed:
             printVariables(c).colorIndex = colorC
         Next
 
-        plotMidule.drawAxis()
+        plotModule.drawAxis()
         tempString = ""
         numOfVariables = psv.startPlotIndex
         With psv
@@ -415,7 +415,7 @@ err_Renamed:
             ' bitmap. Only that one image is exported.
             While numOfVariables <= UBound(printVariables) And .numOfVariablesPlotted < .plotsPerPage
                 vType = printVariables(numOfVariables)
-                plotMidule.plotting(numOfVariables, vType)
+                plotModule.plotting(numOfVariables, vType)
                 tempString = vType.variableName & " " & Math.Round(vType.minValue, 4).ToString() & " TO " & _
                   Math.Round(vType.maxValue, 4).ToString()
                 With psv

@@ -2,7 +2,7 @@
 ''' Drawing routines shared by the plot screen and both export screens. They draw through psv.g
 ''' onto the calling screen's bitmap, using the geometry the caller set in psv.
 ''' </summary>
-Module plotMidule
+Module plotModule
 
     ''' <summary>
     ''' Draws the y axis at the left margin and the x axis along the baseline, with the time of the
@@ -29,7 +29,7 @@ Module plotMidule
         End With
         Exit Sub
 err_:
-        MsgBox("plotMidule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
+        MsgBox("plotModule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
     ''' <summary>
@@ -60,7 +60,7 @@ err_:
         End With
         Exit Sub
 err_:
-        MsgBox("plotMidule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
+        MsgBox("plotModule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
     ''' <summary>
@@ -105,7 +105,7 @@ err_:
         End With
         Exit Sub
 err_:
-        MsgBox("plotMidule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
+        MsgBox("plotModule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
 End Module
