@@ -47,7 +47,7 @@ Public Class ClassReSize
 
 
     Private Sub reSizeSubControls(ByRef c As Control, targetIndex As Integer, startingIndex As Integer)
-        On Error GoTo 888
+        On Error GoTo err_
 
         Dim index As Integer
         Dim i As Integer, j As Integer
@@ -107,7 +107,7 @@ Public Class ClassReSize
 
         Exit Sub
 
-888:
+err_:
         MsgBox("ClassReSize:ReSizeSubControls::" & Err.Description)
     End Sub
     Private Sub reSizePicture(ByRef controlObject As Control)
@@ -130,9 +130,9 @@ Public Class ClassReSize
     End Sub
 
     Public Sub resizeForm(ByRef f As Windows.Forms.Form)
-        ' Any error jumps to the message at 888 and leaves the remaining controls at their old
+        ' Any error jumps to the message at err_ and leaves the remaining controls at their old
         ' size.
-        On Error GoTo 888
+        On Error GoTo err_
 
         Dim i As Integer, j As Integer, index As Integer
         Dim formLeft As Integer, formTop As Integer, labelLeft As Integer, labelTop As Integer
@@ -231,7 +231,7 @@ Public Class ClassReSize
 
         Exit Sub
 
-888:
+err_:
         MsgBox("ClassReSize:ResizeForm::" & Err.Description)
 
     End Sub
@@ -240,7 +240,7 @@ Public Class ClassReSize
         '1 for control
         '2 for subcontrols
 
-        On Error GoTo 888
+        On Error GoTo err_
 
 
         Dim fSize As Single
@@ -324,7 +324,7 @@ Public Class ClassReSize
 
         Return New Font(fontName, fSize, bString)
 
-888:
+err_:
         MsgBox("ClassResize:GetChangeFont::" & Err.Description)
     End Function
 
@@ -343,7 +343,7 @@ Public Class ClassReSize
 
     Private Sub recurseControls(ByRef c As Control, targetIndex As Integer)
 
-        On Error GoTo 888
+        On Error GoTo err_
 
 
         Dim i As Integer, j As Integer
@@ -378,7 +378,7 @@ Public Class ClassReSize
         Next
         Exit Sub
 
-888:
+err_:
         MsgBox("ClassResize:recurseControls::" & Err.Description)
     End Sub
 

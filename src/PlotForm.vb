@@ -154,7 +154,7 @@ Public Class plotForm
         Dim aVar As variableType
         Dim labelStr = ""
         ' After an error the message is shown and the old image stays in the picture box.
-        On Error GoTo 888
+        On Error GoTo err_
 
 
         j = psv.startPlotIndex
@@ -182,7 +182,7 @@ Public Class plotForm
         End While
         irtGraph.Image = bit
         Exit Sub
-888:
+err_:
         MsgBox("IRTGraphModule:" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 

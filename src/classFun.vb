@@ -100,7 +100,6 @@ Public Class ClassFun
 ' On any error a message is shown and psv.abort is set. A function that ends here returns its
 ' type's default: 0, Nothing or False.
 err0:
-            ' 888:
             MsgBox("classFun:new member: " & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
             psv.abort = True
 
@@ -130,7 +129,6 @@ err0:
             Return Nothing
 
 err0:
-            ' 888:
             MsgBox("classFun:findvariable: " & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
             psv.abort = True
 
@@ -173,7 +171,6 @@ err0:
 
 err0:
 
-            ' 888:
             meErr = "classFun:ProcessStep:" & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description
             MsgBox(meErr)
             psv.abort = True
@@ -483,7 +480,6 @@ err0:
 
 err0:
 
-            ' 888:
             stringx = "classFun:" & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description
             MsgBox(stringx)
 
@@ -516,7 +512,6 @@ err0:
             Next
             Exit Sub
 err0:
-            ' 888:
             MsgBox("classFun: getValueFromVariable: " & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
             psv.abort = True
 
@@ -665,7 +660,6 @@ err0:
 
 err1:
 
-            ' 888:
             MsgBox("classFun:checkParameterok: " & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
             psv.abort = True
 

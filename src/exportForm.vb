@@ -70,7 +70,6 @@ Public Class exportForm
         delimiterCombo.SelectedIndex = psv.delimiterComboSelectedIndex
         Exit Sub
 err_:
-888:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
@@ -86,7 +85,6 @@ err_:
         exportPath = pathText.Text
         Exit Sub
 err_:
-888:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
@@ -189,7 +187,6 @@ err_:
         End If
         Exit Sub
 err_:
-888:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 
@@ -393,7 +390,6 @@ err_:
         exportPath = pathText.Text
         Exit Sub
 err_:
-888:
         If Not IsNothing(filewriter) Then filewriter.Close()
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
@@ -481,7 +477,6 @@ err_:
         irtGraph.Image = bit
         Exit Sub
 err_:
-888:
         MsgBox("IRTGraphModule:" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
         psv.totalNumPlotted = psv.totalNumPlotted + psv.plotsPerPage
     End Sub
@@ -500,7 +495,6 @@ err_:
         reptHeader = temp0 & temp1 & StrDup(60 - Len(temp1), " ") & "Date of Print:" & dt.ToString(formatString) & " \par "
         Return reptHeader
 err_:
-888:
         MsgBox("ExportForm: " & Err.Description)
     End Function
 
@@ -554,7 +548,6 @@ err_:
 
         Exit Sub
 err_:
-888:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod().Name & "::" & Err.Description)
     End Sub
 

@@ -13,7 +13,7 @@ Public Class exportForm2
     Private Sub exportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim exportDirInfo As IO.DirectoryInfo
 
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         extensionText.Text = "rtf"
         extensionText.Enabled = False
@@ -62,13 +62,13 @@ Public Class exportForm2
             delimiterCombo.SelectedIndex = .delimiterComboSelectedIndex
         End With
         Exit Sub
-err_Renamed:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
     Private Sub changePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles changePathButton.Click
         Dim returnString As String
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         FolderBrowserDialog1.SelectedPath = pathText.Text
         FolderBrowserDialog1.ShowDialog()
@@ -77,7 +77,7 @@ err_Renamed:
         If Len(returnString) > 0 Then pathText.Text = FolderBrowserDialog1.SelectedPath
         exportPath = pathText.Text
         Exit Sub
-err_Renamed:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
@@ -148,7 +148,7 @@ err_Renamed:
 
         If Len(exportPath) = 0 Then exportPath = Application.StartupPath & "\export"
         exportDirInfo = New System.IO.DirectoryInfo(exportPath)
-        On Error GoTo err_Renamed
+        On Error GoTo err_
         With OpenFileDialog1
             .InitialDirectory = exportPath
             .Multiselect = False
@@ -172,7 +172,7 @@ err_Renamed:
             exportFN.Text = baseFileName
         End If
         Exit Sub
-err_Renamed:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
@@ -184,7 +184,7 @@ err_Renamed:
         Dim possibleBadCharacters(8) As Char
         Dim vType As ClassVar.variableType
         delimiterString = ","
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         exportFN.Text = Trim(exportFN.Text)
         extensionText.Text = Trim(extensionText.Text)
@@ -354,7 +354,7 @@ err_Renamed:
         outputFileText.Text = outFileName
         exportPath = pathText.Text
         Exit Sub
-err_Renamed:
+err_:
         If Not IsNothing(filewriter) Then filewriter.Close()
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
@@ -391,7 +391,7 @@ err_Renamed:
         Dim tempString As String
         Dim colorC, numOfVariables, c As Integer
         Dim vType As ClassVar.variableType
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         ' Cycles colour indices 1..5 over the printed variables; for example, seven variables get
         ' 1,2,3,4,5,1,2.
@@ -432,13 +432,13 @@ err_Renamed:
         ' that is copied to the clipboard.
         irtGraph.Image = bit
         Exit Sub
-err_Renamed:
+err_:
         MsgBox("IRTGraphModule:" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
     Public Function includeHeading() As String
 
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         ' Starts the RTF document. The colour table has an empty first entry and then five
         ' colours, so \cf1 to \cf5 in the plot notes pick those five. plotGraph keeps colorIndex
@@ -465,7 +465,7 @@ err_Renamed:
         includeHeading = includeHeading + StrYoung + _
                 Strings.StrDup(60 - Len(StrYoung), " ") + "Date of Print:" + tNow.ToString(dateFormat) + " \par "
         Exit Function
-err_Renamed:
+err_:
         MsgBox("ExportForm: " & Err.Description)
     End Function
 
@@ -473,7 +473,7 @@ err_Renamed:
         Dim strResponse As Microsoft.VisualBasic.MsgBoxResult
         Dim myprocess As Process
         Dim myProcessInfo As ProcessStartInfo
-        On Error GoTo err_Renamed
+        On Error GoTo err_
 
         If Len(Trim(outFileName)) = 0 Then
             strResponse = MsgBox("No output file found. Go to export directory ? ", MsgBoxStyle.YesNo)
@@ -512,7 +512,7 @@ err_Renamed:
             End If
         End If
         Exit Sub
-err_Renamed:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 

@@ -5,7 +5,7 @@ Module formRPNModule
         ' Three passes: the text is split into tokens, with B-functions computed on the spot;
         ' variable names are replaced by their values; the tokens go through convertToRPN and
         ' evaluateResult.
-        On Error GoTo Err_Renamed
+        On Error GoTo err_
         Dim i As Integer
         Dim c As String
         Dim _unary, pookAhead As Boolean
@@ -138,7 +138,7 @@ ReStart:
                     If isBFunction(workingString, bfunc) Then
                         ' After a space, the argument starts at the first "(" that follows, so a
                         ' name, a space and then its bracket still works. With no "(" left,
-                        ' startBracket is 0 and InStr raises an error that lands in Err_Renamed.
+                        ' startBracket is 0 and InStr raises an error that lands in err_.
                         startBracket = InStr(i, formula, "(") ' take sin in sin( and not amp[Sin]
                         endBracket = InStr(startBracket, formula, ")")
                         replaceString = Mid(formula, startBracket + 1, endBracket - startBracket - 1) 'number between brackets
@@ -209,7 +209,7 @@ ReStart:
                         ' there is empty. psv.abort is still set and the function returns 0.
                         If IsNothing(tempVar) Then
                             MsgBox(tokenExpression(i) & " Not resolved ")
-                            GoTo Err_Renamed
+                            GoTo err_
                         End If
 
                         ' Any name containing ".A", which includes every ".AB" name, reads
@@ -242,7 +242,6 @@ ReStart:
 
         Next
 
-666:
 
         If negStart = False Then
             errorMessage = "Evaluate Formula Error. "              ' Unable to resolve Exit function to avoid exception
@@ -262,8 +261,7 @@ ReStart:
 
 ' Reached by a runtime error or by the GoTo for an unresolved name. The function then ends without
 ' Return and yields 0, so a successful run must leave through the Return above.
-Err_Renamed:
-888:
+err_:
         errorMessage = "ModuleFormRPN:" & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description
         MsgBox(errorMessage)
         psv.abort = True
@@ -421,7 +419,7 @@ Err_Renamed:
     ''' item.
     ''' </summary>
     Private Function convertToRPN(ByVal tokenList As List(Of String)) As Stack(Of String)
-        On Error GoTo Err_Renamed
+        On Error GoTo err_
         Dim tokenStack, outstrings As New Stack(Of String)
         Dim tk As String = ""
         Dim i As Integer    ' initialize empty stack
@@ -482,8 +480,7 @@ Err_Renamed:
             outstrings.Push(tokenStack.Pop)         ' output the stack
         End While
         Return outstrings
-Err_Renamed:
-888:
+err_:
         MsgBox("ModuleFormRPN:" & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
     End Function
     Public Function isOperator(ByVal charx As String) As Boolean
@@ -528,7 +525,7 @@ Err_Renamed:
         Dim popped As String
         Dim i As Integer
         Dim st As New Stack(Of String)
-        On Error GoTo Err_Renamed
+        On Error GoTo err_
         For i = UBound(strings) To 0 Step -1                            ' scan input expression from left to right
             If isOperator(strings(i)) Then
                 b = Val(st.Pop)
@@ -705,8 +702,7 @@ Err_Renamed:
         ' Only the top value is returned; anything left under it is dropped.
         _returnValue = st.Pop
         Return _returnValue
-Err_Renamed:
-888:
+err_:
         MsgBox("ModuleFormRPN:" & System.Reflection.MethodInfo.GetCurrentMethod.Name & "::" & Err.Description)
         ' A function given too few values makes Pop raise on an empty stack. strings(i) names the
         ' function that was being applied.

@@ -1,6 +1,6 @@
 Public Class simulateForm
     Private Sub simulateForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        On Error GoTo L0
+        On Error GoTo err_
 
         Dim x As Integer
 
@@ -16,7 +16,7 @@ Public Class simulateForm
         End If
 
         ' Items start at 1, so the index is one less: 10 runs select index 9. Runs outside 1 to
-        ' 650 raise an error handled at L0.
+        ' 650 raise an error handled at err_.
         yearCombo.SelectedIndex = psv.simulationRuns - 1 'base zero collec.
 
         plotDataCombo.Items.Add("Raw-scores")
@@ -33,7 +33,7 @@ Public Class simulateForm
 
         Exit Sub
 
-L0: '888:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
 
     End Sub
@@ -47,7 +47,7 @@ L0: '888:
         Dim sline As String
         sline = ""
 
-        On Error GoTo L0
+        On Error GoTo err_
 
         psv.abort = False
 
@@ -181,14 +181,14 @@ L0: '888:
 
         Exit Sub
 
-L0: '888:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
         psv.abort = True
     End Sub
 
     Private Sub plotButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles plotButton.Click
 
-        On Error GoTo L0
+        On Error GoTo err_
 
 
         If IsNothing(printVariables) Then
@@ -222,7 +222,7 @@ L0: '888:
 
         Exit Sub
 
-L0: '888:
+err_:
         MsgBox(Me.Name & ":" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
