@@ -13,8 +13,8 @@ Imports System.Windows.Forms
 Public Class ClassReSize
 
 
-    'orignal property control sizes 
-    Structure orginalType
+    'original property control sizes 
+    Structure originalType
         Dim formName As String
         Dim width As Integer
         Dim height As Integer
@@ -43,7 +43,7 @@ Public Class ClassReSize
 
     End Structure
 
-    Public originalSizes() As orginalType
+    Public originalSizes() As originalType
 
 
     Private Sub reSizeSubControls(ByRef c As Control, targetIndex As Integer, startingIndex As Integer)
@@ -137,15 +137,15 @@ err_:
         Dim i As Integer, j As Integer, index As Integer
         Dim formLeft As Integer, formTop As Integer, labelLeft As Integer, labelTop As Integer
         Dim foundForm As Boolean
-        Dim leftAdjust() As Single
-        ReDim leftAdjust(1)
-        leftAdjust(0) = 0
-        leftAdjust(1) = 0
+        Dim sizeAdjust() As Single
+        ReDim sizeAdjust(1)
+        sizeAdjust(0) = 0
+        sizeAdjust(1) = 0
         ' Below 0.81 the form gets 8 px more width and 10 px more height; index 0 feeds height,
         ' index 1 feeds width.
         If currentZoomSize < 0.81 Then
-            leftAdjust(0) = 10
-            leftAdjust(1) = 8
+            sizeAdjust(0) = 10
+            sizeAdjust(1) = 8
         End If
         Dim tempF As Form = My.Forms.topForm
 
@@ -157,8 +157,8 @@ err_:
         ' Taken before Width and Height change below, so this is the midpoint at the old zoom.
         formLeft = CInt(tempF.Left + Int(0.5 * tempF.Width))
         formTop = CInt(tempF.Top + Int(0.5 * tempF.Height))
-        tempF.Width = CInt(originalSizes(0).width * currentZoomSize + leftAdjust(1))
-        tempF.Height = CInt(originalSizes(0).height * currentZoomSize + leftAdjust(0))
+        tempF.Width = CInt(originalSizes(0).width * currentZoomSize + sizeAdjust(1))
+        tempF.Height = CInt(originalSizes(0).height * currentZoomSize + sizeAdjust(0))
 
         'Scaling algorithm for centering based on mid point of labels box and mid point of screen forms
 
@@ -255,16 +255,16 @@ err_:
         Else
             fontName = "Times New Roman"
         End If
-        Dim bString As FontStyle
+        Dim style As FontStyle
         ' Only bold survives; italic is kept only together with bold, and underline or strikeout
         ' is dropped.
         If cf.Bold Then
-            bString = FontStyle.Bold
+            style = FontStyle.Bold
         Else
-            bString = FontStyle.Regular
+            style = FontStyle.Regular
         End If
         If cf.Bold And cf.Italic Then
-            bString = FontStyle.Bold Or FontStyle.Italic
+            style = FontStyle.Bold Or FontStyle.Italic
         End If
         Dim ofs As Single
         If mode = 0 Then
@@ -322,7 +322,7 @@ err_:
             End If
         End If
 
-        Return New Font(fontName, fSize, bString)
+        Return New Font(fontName, fSize, style)
 
 err_:
         MsgBox("ClassResize:GetChangeFont::" & Err.Description)

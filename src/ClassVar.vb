@@ -52,7 +52,7 @@ Public Class ClassVar
     Public Class variableType
         Public variableName As String
         Public variableNum As Integer
-        Public b As Integer = 0
+        Public varType As Integer = 0
         Public printable As Integer = 0
         Public initValue As Double
         Public ceilingValue As Double
@@ -78,7 +78,7 @@ Public Class ClassVar
         Public Sub New(ByVal _variableType As Integer, ByVal _variableName As String, Optional ByVal _initialized As Boolean = False, Optional ByVal _initValue As Double = 0, Optional ByVal _ceilingValue As Double = 99999)
             ' _variableType = (TS, Var, Const, Lookup)
             variableName = _variableName
-            b = _variableType
+            varType = _variableType
             initValue = _initValue
             ceilingValue = _ceilingValue
             currentValue = initValue
@@ -93,7 +93,7 @@ Public Class ClassVar
             minValue = 999999999
             maxValue = -999999999
             ' Type code 3 keeps its current and previous values across a reset.
-            If b <> 3 Then
+            If varType <> 3 Then
                 currentValue = initValue
                 previousValue = initValue
             End If

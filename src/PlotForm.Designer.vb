@@ -30,7 +30,7 @@ Partial Class plotForm
         Me.previousButton = New System.Windows.Forms.Button()
         Me.topButton = New System.Windows.Forms.Button()
         Me.endButton = New System.Windows.Forms.Button()
-        Me.nevigatePanel = New System.Windows.Forms.Panel()
+        Me.navigatePanel = New System.Windows.Forms.Panel()
         Me.blueText = New System.Windows.Forms.TextBox()
         Me.greenText = New System.Windows.Forms.TextBox()
         Me.redText = New System.Windows.Forms.TextBox()
@@ -39,10 +39,10 @@ Partial Class plotForm
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.penWidthCombox = New System.Windows.Forms.ComboBox()
+        Me.penWidthCombo = New System.Windows.Forms.ComboBox()
         Me.changeBoundButton = New System.Windows.Forms.Button()
         CType(Me.irtGraph, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.nevigatePanel.SuspendLayout()
+        Me.navigatePanel.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.SuspendLayout()
@@ -130,17 +130,17 @@ Partial Class plotForm
         Me.endButton.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.endButton.UseVisualStyleBackColor = True
         '
-        'nevigatePanel
+        'navigatePanel
         '
-        Me.nevigatePanel.Controls.Add(Me.nextButton)
-        Me.nevigatePanel.Controls.Add(Me.previousButton)
-        Me.nevigatePanel.Controls.Add(Me.endButton)
-        Me.nevigatePanel.Controls.Add(Me.topButton)
-        Me.nevigatePanel.Location = New System.Drawing.Point(489, 474)
-        Me.nevigatePanel.Name = "nevigatePanel"
-        Me.nevigatePanel.Size = New System.Drawing.Size(118, 46)
-        Me.nevigatePanel.TabIndex = 14
-        Me.nevigatePanel.Visible = False
+        Me.navigatePanel.Controls.Add(Me.nextButton)
+        Me.navigatePanel.Controls.Add(Me.previousButton)
+        Me.navigatePanel.Controls.Add(Me.endButton)
+        Me.navigatePanel.Controls.Add(Me.topButton)
+        Me.navigatePanel.Location = New System.Drawing.Point(489, 474)
+        Me.navigatePanel.Name = "navigatePanel"
+        Me.navigatePanel.Size = New System.Drawing.Size(118, 46)
+        Me.navigatePanel.TabIndex = 14
+        Me.navigatePanel.Visible = False
         '
         'blueText
         '
@@ -219,7 +219,7 @@ Partial Class plotForm
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.Label4)
-        Me.Panel2.Controls.Add(Me.penWidthCombox)
+        Me.Panel2.Controls.Add(Me.penWidthCombo)
         Me.Panel2.Controls.Add(Me.blueText)
         Me.Panel2.Controls.Add(Me.blackText)
         Me.Panel2.Controls.Add(Me.purpleText)
@@ -240,17 +240,17 @@ Partial Class plotForm
         Me.Label4.TabIndex = 27
         Me.Label4.Text = "Graph Pen Width:"
         '
-        'penWidthCombox
+        'penWidthCombo
         '
-        Me.penWidthCombox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.penWidthCombox.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.penWidthCombox.FormattingEnabled = True
-        Me.penWidthCombox.Items.AddRange(New Object() {"2", "3", "4"})
-        Me.penWidthCombox.Location = New System.Drawing.Point(376, 30)
-        Me.penWidthCombox.Margin = New System.Windows.Forms.Padding(4)
-        Me.penWidthCombox.Name = "penWidthCombox"
-        Me.penWidthCombox.Size = New System.Drawing.Size(84, 21)
-        Me.penWidthCombox.TabIndex = 0
+        Me.penWidthCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.penWidthCombo.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.penWidthCombo.FormattingEnabled = True
+        Me.penWidthCombo.Items.AddRange(New Object() {"2", "3", "4"})
+        Me.penWidthCombo.Location = New System.Drawing.Point(376, 30)
+        Me.penWidthCombo.Margin = New System.Windows.Forms.Padding(4)
+        Me.penWidthCombo.Name = "penWidthCombo"
+        Me.penWidthCombo.Size = New System.Drawing.Size(84, 21)
+        Me.penWidthCombo.TabIndex = 0
         '
         'changeBoundButton
         '
@@ -273,7 +273,7 @@ Partial Class plotForm
         Me.Controls.Add(Me.changeBoundButton)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.nevigatePanel)
+        Me.Controls.Add(Me.navigatePanel)
         Me.Controls.Add(Me.quitCmd)
         Me.Controls.Add(Me.recordLabel)
         Me.Controls.Add(Me.irtGraph)
@@ -283,7 +283,7 @@ Partial Class plotForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "irtForm"
         CType(Me.irtGraph, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.nevigatePanel.ResumeLayout(False)
+        Me.navigatePanel.ResumeLayout(False)
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.Panel2.ResumeLayout(False)
@@ -299,7 +299,7 @@ Partial Class plotForm
     Friend WithEvents previousButton As System.Windows.Forms.Button
     Friend WithEvents topButton As System.Windows.Forms.Button
     Friend WithEvents endButton As System.Windows.Forms.Button
-    Friend WithEvents nevigatePanel As System.Windows.Forms.Panel
+    Friend WithEvents navigatePanel As System.Windows.Forms.Panel
     Friend WithEvents blueText As System.Windows.Forms.TextBox
     Friend WithEvents greenText As System.Windows.Forms.TextBox
     Friend WithEvents redText As System.Windows.Forms.TextBox
@@ -308,6 +308,6 @@ Partial Class plotForm
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents penWidthCombox As System.Windows.Forms.ComboBox
+    Friend WithEvents penWidthCombo As System.Windows.Forms.ComboBox
     Friend WithEvents changeBoundButton As System.Windows.Forms.Button
 End Class

@@ -40,7 +40,7 @@ Public Class plotForm
         psv.plotStart = irtGraph.Height - psv.topMargin
 
         If UBound(printVariables) + 1 > psv.plotsPerPage Then
-            nevigatePanel.Visible = True
+            navigatePanel.Visible = True
             previousButton.Enabled = False
             topButton.Enabled = False
         End If
@@ -64,7 +64,7 @@ Public Class plotForm
         ' The list holds "2", "3" and "4", so a width of 3 gives index 1. Setting the index raises
         ' SelectedIndexChanged, which calls rePlot, so the bitmap and the colour boxes must be
         ' ready before this line.
-        penWidthCombox.SelectedIndex = psv.graphPenWidth - 2
+        penWidthCombo.SelectedIndex = psv.graphPenWidth - 2
 
         If psv.plotsPerPage = 1 Or psv.scaleComboSelectedindex = 1 Then
             changeBoundButton.Enabled = True
@@ -186,8 +186,8 @@ err_:
         MsgBox("IRTGraphModule:" & System.Reflection.MethodBase.GetCurrentMethod.Name & "::" & Err.Description)
     End Sub
 
-    Private Sub penWidthCombox_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles penWidthCombox.SelectedIndexChanged
-        psv.graphPenWidth = Val(penWidthCombox.SelectedItem)
+    Private Sub penWidthCombo_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles penWidthCombo.SelectedIndexChanged
+        psv.graphPenWidth = Val(penWidthCombo.SelectedItem)
         rePlot()
     End Sub
 

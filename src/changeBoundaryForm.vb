@@ -1,6 +1,6 @@
 Public Class changeBoundaryForm
 
-    Private Sub plotForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub changeBoundaryForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         ' Stored bounds are rounded first so the shown text matches the values the plot checks

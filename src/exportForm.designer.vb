@@ -49,7 +49,7 @@ Partial Class exportForm
         Me.spaceWidthCombo = New System.Windows.Forms.ComboBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label6 = New System.Windows.Forms.Label
-        Me.inCludeCheck = New System.Windows.Forms.CheckBox
+        Me.includeCheck = New System.Windows.Forms.CheckBox
         Me.headingText = New System.Windows.Forms.TextBox
         Me.graphCheck = New System.Windows.Forms.CheckBox
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
@@ -57,7 +57,7 @@ Partial Class exportForm
         Me.Label9 = New System.Windows.Forms.Label
         Me.plotPerPageCombo = New System.Windows.Forms.ComboBox
         Me.scaleCombo = New System.Windows.Forms.ComboBox
-        Me.penWidthCombox = New System.Windows.Forms.ComboBox
+        Me.penWidthCombo = New System.Windows.Forms.ComboBox
         Me.Label10 = New System.Windows.Forms.Label
         Me.selectButton = New System.Windows.Forms.Button
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
@@ -331,17 +331,17 @@ Partial Class exportForm
         Me.Label6.TabIndex = 14
         Me.Label6.Text = "Decimal Places"
         '
-        'inCludeCheck
+        'includeCheck
         '
-        Me.inCludeCheck.AutoSize = True
-        Me.inCludeCheck.Checked = True
-        Me.inCludeCheck.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.inCludeCheck.Location = New System.Drawing.Point(34, 68)
-        Me.inCludeCheck.Name = "inCludeCheck"
-        Me.inCludeCheck.Size = New System.Drawing.Size(160, 19)
-        Me.inCludeCheck.TabIndex = 2
-        Me.inCludeCheck.Text = "Include Heading && Date:"
-        Me.inCludeCheck.UseVisualStyleBackColor = True
+        Me.includeCheck.AutoSize = True
+        Me.includeCheck.Checked = True
+        Me.includeCheck.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.includeCheck.Location = New System.Drawing.Point(34, 68)
+        Me.includeCheck.Name = "includeCheck"
+        Me.includeCheck.Size = New System.Drawing.Size(160, 19)
+        Me.includeCheck.TabIndex = 2
+        Me.includeCheck.Text = "Include Heading && Date:"
+        Me.includeCheck.UseVisualStyleBackColor = True
         '
         'headingText
         '
@@ -415,17 +415,17 @@ Partial Class exportForm
         Me.scaleCombo.Size = New System.Drawing.Size(126, 23)
         Me.scaleCombo.TabIndex = 1
         '
-        'penWidthCombox
+        'penWidthCombo
         '
-        Me.penWidthCombox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.penWidthCombox.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.penWidthCombox.FormattingEnabled = True
-        Me.penWidthCombox.Items.AddRange(New Object() {"2", "3", "4"})
-        Me.penWidthCombox.Location = New System.Drawing.Point(440, 126)
-        Me.penWidthCombox.Margin = New System.Windows.Forms.Padding(4)
-        Me.penWidthCombox.Name = "penWidthCombox"
-        Me.penWidthCombox.Size = New System.Drawing.Size(58, 21)
-        Me.penWidthCombox.TabIndex = 6
+        Me.penWidthCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.penWidthCombo.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.penWidthCombo.FormattingEnabled = True
+        Me.penWidthCombo.Items.AddRange(New Object() {"2", "3", "4"})
+        Me.penWidthCombo.Location = New System.Drawing.Point(440, 126)
+        Me.penWidthCombo.Margin = New System.Windows.Forms.Padding(4)
+        Me.penWidthCombo.Name = "penWidthCombo"
+        Me.penWidthCombo.Size = New System.Drawing.Size(58, 21)
+        Me.penWidthCombo.TabIndex = 6
         '
         'Label10
         '
@@ -476,7 +476,7 @@ Partial Class exportForm
         Me.ClientSize = New System.Drawing.Size(770, 530)
         Me.Controls.Add(Me.includeInitCheck)
         Me.Controls.Add(Me.Label10)
-        Me.Controls.Add(Me.penWidthCombox)
+        Me.Controls.Add(Me.penWidthCombo)
         Me.Controls.Add(Me.scaleCombo)
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.plotPerPageCombo)
@@ -484,7 +484,7 @@ Partial Class exportForm
         Me.Controls.Add(Me.RichTextBox1)
         Me.Controls.Add(Me.graphCheck)
         Me.Controls.Add(Me.headingText)
-        Me.Controls.Add(Me.inCludeCheck)
+        Me.Controls.Add(Me.includeCheck)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.spaceWidthCombo)
@@ -529,7 +529,7 @@ Partial Class exportForm
     Friend WithEvents spaceWidthCombo As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents inCludeCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents includeCheck As System.Windows.Forms.CheckBox
     Friend WithEvents headingText As System.Windows.Forms.TextBox
     Friend WithEvents graphCheck As System.Windows.Forms.CheckBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
@@ -540,7 +540,7 @@ Partial Class exportForm
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents plotPerPageCombo As System.Windows.Forms.ComboBox
     Friend WithEvents scaleCombo As System.Windows.Forms.ComboBox
-    Friend WithEvents penWidthCombox As System.Windows.Forms.ComboBox
+    Friend WithEvents penWidthCombo As System.Windows.Forms.ComboBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents outputFileText As System.Windows.Forms.TextBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

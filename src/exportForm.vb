@@ -63,7 +63,7 @@ Public Class exportForm
         plotPerPageCombo.SelectedIndex = psv.plotsPerPage - 1
         ' This must follow plotDataCombo, because that handler refills scaleCombo's items.
         scaleCombo.SelectedIndex = psv.scaleComboSelectedindex
-        penWidthCombox.SelectedIndex = psv.graphPenWidth - 2
+        penWidthCombo.SelectedIndex = psv.graphPenWidth - 2
 
         spaceWidthCombo.SelectedIndex = psv.spaceWidthSelectedIndex
         decimalCombo.SelectedIndex = psv.decimalComboSelectedIndex
@@ -129,8 +129,8 @@ err_:
         psv.plotsPerPage = plotPerPageCombo.SelectedIndex + 1
     End Sub
 
-    Private Sub penWidthCombox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles penWidthCombox.SelectedIndexChanged
-        psv.graphPenWidth = penWidthCombox.SelectedIndex + 2
+    Private Sub penWidthCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles penWidthCombo.SelectedIndexChanged
+        psv.graphPenWidth = penWidthCombo.SelectedIndex + 2
     End Sub
 
     Private Sub graphCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles graphCheck.CheckedChanged
@@ -150,8 +150,8 @@ err_:
             exportPath = Application.StartupPath & "\export"
         End If
         Dim dir As New IO.DirectoryInfo(exportPath)
-        Dim fileclader As String
-        Dim isrtfFile As Integer
+        Dim chosenFile As String
+        Dim dotPos As Integer
         Dim fileFilter As String
         fileFilter = "RTF Files(.rtf)|*.rtf"
         If graphCheck.Checked = False Then
@@ -169,19 +169,19 @@ err_:
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
-        fileclader = OpenFileDialog1.FileName
-        pathText.Text = IO.Path.GetDirectoryName(fileclader)
-        isrtfFile = InStrRev(fileclader, ".")  ' test file extension
-        Dim Strs() As String = Split(IO.Path.GetFileName(fileclader), "\")
+        chosenFile = OpenFileDialog1.FileName
+        pathText.Text = IO.Path.GetDirectoryName(chosenFile)
+        dotPos = InStrRev(chosenFile, ".")  ' test file extension
+        Dim Strs() As String = Split(IO.Path.GetFileName(chosenFile), "\")
         Dim fileName As String = Strs(UBound(Strs))
         ' The extension comes from the last dot of the file name only, so a dot in a folder name
         ' is ignored. For example, "run.1.csv" gives name "run.1" and extension "csv". With no
         ' dot, the extension box is left unchanged.
-        isrtfFile = InStrRev(fileName, ".")  ' test file extension
+        dotPos = InStrRev(fileName, ".")  ' test file extension
 
-        If isrtfFile > 0 Then
-            exportFN.Text = Mid(fileName, 1, isrtfFile - 1)
-            extensionText.Text = Mid(fileName, isrtfFile + 1)
+        If dotPos > 0 Then
+            exportFN.Text = Mid(fileName, 1, dotPos - 1)
+            extensionText.Text = Mid(fileName, dotPos + 1)
         Else
             exportFN.Text = fileName
         End If
@@ -245,7 +245,7 @@ err_:
             ' after exportGraph closes it, and every text line is followed by "\par ".
             filewriter.WriteLine(includeHeading)
         End If
-        If inCludeCheck.Checked = True Then
+        If includeCheck.Checked = True Then
             temp1 = headingText.Text
             If graphCheck.Checked = True Then temp1 = Replace(Replace(Replace(temp1, "\", "\\"), "{", "\{"), "}", "\}")
             filewriter.WriteLine(temp1 & ", " & plotDataCombo.SelectedItem & ",   Date: " & dt.ToString(formatString))

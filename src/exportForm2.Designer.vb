@@ -25,7 +25,7 @@ Partial Class exportForm2
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(exportForm2))
         Me.Label10 = New System.Windows.Forms.Label()
-        Me.penWidthCombox = New System.Windows.Forms.ComboBox()
+        Me.penWidthCombo = New System.Windows.Forms.ComboBox()
         Me.scaleCombo = New System.Windows.Forms.ComboBox()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.plotPerPageCombo = New System.Windows.Forms.ComboBox()
@@ -33,7 +33,7 @@ Partial Class exportForm2
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.graphCheck = New System.Windows.Forms.CheckBox()
         Me.headingText = New System.Windows.Forms.TextBox()
-        Me.inCludeCheck = New System.Windows.Forms.CheckBox()
+        Me.includeCheck = New System.Windows.Forms.CheckBox()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.spaceWidthCombo = New System.Windows.Forms.ComboBox()
@@ -79,18 +79,18 @@ Partial Class exportForm2
         Me.Label10.TabIndex = 144
         Me.Label10.Text = "Pen Width"
         '
-        'penWidthCombox
+        'penWidthCombo
         '
-        Me.penWidthCombox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.penWidthCombox.Enabled = False
-        Me.penWidthCombox.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.penWidthCombox.FormattingEnabled = True
-        Me.penWidthCombox.Items.AddRange(New Object() {"2", "3", "4"})
-        Me.penWidthCombox.Location = New System.Drawing.Point(423, 126)
-        Me.penWidthCombox.Margin = New System.Windows.Forms.Padding(4)
-        Me.penWidthCombox.Name = "penWidthCombox"
-        Me.penWidthCombox.Size = New System.Drawing.Size(58, 21)
-        Me.penWidthCombox.TabIndex = 134
+        Me.penWidthCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.penWidthCombo.Enabled = False
+        Me.penWidthCombo.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.penWidthCombo.FormattingEnabled = True
+        Me.penWidthCombo.Items.AddRange(New Object() {"2", "3", "4"})
+        Me.penWidthCombo.Location = New System.Drawing.Point(423, 126)
+        Me.penWidthCombo.Margin = New System.Windows.Forms.Padding(4)
+        Me.penWidthCombo.Name = "penWidthCombo"
+        Me.penWidthCombo.Size = New System.Drawing.Size(58, 21)
+        Me.penWidthCombo.TabIndex = 134
         '
         'scaleCombo
         '
@@ -171,18 +171,18 @@ Partial Class exportForm2
         Me.headingText.Size = New System.Drawing.Size(304, 30)
         Me.headingText.TabIndex = 129
         '
-        'inCludeCheck
+        'includeCheck
         '
-        Me.inCludeCheck.AutoSize = True
-        Me.inCludeCheck.Checked = True
-        Me.inCludeCheck.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.inCludeCheck.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inCludeCheck.Location = New System.Drawing.Point(14, 69)
-        Me.inCludeCheck.Name = "inCludeCheck"
-        Me.inCludeCheck.Size = New System.Drawing.Size(160, 19)
-        Me.inCludeCheck.TabIndex = 127
-        Me.inCludeCheck.Text = "Include Heading && Date:"
-        Me.inCludeCheck.UseVisualStyleBackColor = True
+        Me.includeCheck.AutoSize = True
+        Me.includeCheck.Checked = True
+        Me.includeCheck.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.includeCheck.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.includeCheck.Location = New System.Drawing.Point(14, 69)
+        Me.includeCheck.Name = "includeCheck"
+        Me.includeCheck.Size = New System.Drawing.Size(160, 19)
+        Me.includeCheck.TabIndex = 127
+        Me.includeCheck.Text = "Include Heading && Date:"
+        Me.includeCheck.UseVisualStyleBackColor = True
         '
         'Label6
         '
@@ -478,7 +478,7 @@ Partial Class exportForm2
         Me.ClientSize = New System.Drawing.Size(770, 530)
         Me.Controls.Add(Me.includeInitCheck)
         Me.Controls.Add(Me.Label10)
-        Me.Controls.Add(Me.penWidthCombox)
+        Me.Controls.Add(Me.penWidthCombo)
         Me.Controls.Add(Me.scaleCombo)
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.plotPerPageCombo)
@@ -486,7 +486,7 @@ Partial Class exportForm2
         Me.Controls.Add(Me.RichTextBox1)
         Me.Controls.Add(Me.graphCheck)
         Me.Controls.Add(Me.headingText)
-        Me.Controls.Add(Me.inCludeCheck)
+        Me.Controls.Add(Me.includeCheck)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.spaceWidthCombo)
@@ -513,7 +513,7 @@ Partial Class exportForm2
 
     End Sub
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents penWidthCombox As System.Windows.Forms.ComboBox
+    Friend WithEvents penWidthCombo As System.Windows.Forms.ComboBox
     Friend WithEvents scaleCombo As System.Windows.Forms.ComboBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents plotPerPageCombo As System.Windows.Forms.ComboBox
@@ -521,7 +521,7 @@ Partial Class exportForm2
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
     Friend WithEvents graphCheck As System.Windows.Forms.CheckBox
     Friend WithEvents headingText As System.Windows.Forms.TextBox
-    Friend WithEvents inCludeCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents includeCheck As System.Windows.Forms.CheckBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents spaceWidthCombo As System.Windows.Forms.ComboBox

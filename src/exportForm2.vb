@@ -56,7 +56,7 @@ Public Class exportForm2
             plotPerPageCombo.SelectedIndex = .plotsPerPage - 1
             scaleCombo.SelectedIndex = .scaleComboSelectedindex
             ' Pen widths 2..4 map to indices 0..2.
-            penWidthCombox.SelectedIndex = .graphPenWidth - 2
+            penWidthCombo.SelectedIndex = .graphPenWidth - 2
             spaceWidthCombo.SelectedIndex = .spaceWidthSelectedIndex
             decimalCombo.SelectedIndex = .decimalComboSelectedIndex
             delimiterCombo.SelectedIndex = .delimiterComboSelectedIndex
@@ -122,8 +122,8 @@ err_:
         psv.plotsPerPage = plotPerPageCombo.SelectedIndex + 1
     End Sub
 
-    Private Sub penWidthCombox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles penWidthCombox.SelectedIndexChanged
-        psv.graphPenWidth = penWidthCombox.SelectedIndex + 2
+    Private Sub penWidthCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles penWidthCombo.SelectedIndexChanged
+        psv.graphPenWidth = penWidthCombo.SelectedIndex + 2
     End Sub
     ''' <summary>
     ''' Graph export always produces RTF, so the extension is locked to rtf. Plain text lets the
@@ -182,7 +182,7 @@ err_:
         Dim dateFormat As String = ""
         Dim tNow As DateTime
         Dim possibleBadCharacters(8) As Char
-        Dim vType As ClassVar.variableType
+        Dim printVar As ClassVar.variableType
         delimiterString = ","
         On Error GoTo err_
 
@@ -212,9 +212,9 @@ err_:
         ' Builds the path from the text in the path box, not from exportPath.
         outFileName = pathText.Text & "\" & exportFN.Text & "." & Trim(extensionText.Text)
         If System.IO.File.Exists(outFileName) Then
-            Dim foo As Integer
-            foo = MsgBox("File already existed. Overwrite ? ", MsgBoxStyle.YesNo)
-            If foo = MsgBoxResult.No Then Exit Sub
+            Dim answer As Integer
+            answer = MsgBox("File already existed. Overwrite ? ", MsgBoxStyle.YesNo)
+            If answer = MsgBoxResult.No Then Exit Sub
         End If
         dateFormat = "d/MMM/yyyy HH:mm"
         tNow = DateTime.Now
@@ -225,7 +225,7 @@ err_:
         ' written after the graph, so every line break in between must be written as "\par ".
         If graphCheck.Checked Then _
             filewriter.WriteLine(includeHeading())
-        If inCludeCheck.Checked Then
+        If includeCheck.Checked Then
             rowString = headingText.Text
             If graphCheck.Checked Then rowString = Replace(Replace(Replace(rowString, "\", "\\"), "{", "\{"), "}", "\}")
             filewriter.WriteLine(rowString & ", " & plotDataCombo.SelectedItem & _
@@ -303,12 +303,12 @@ err_:
                 ' The row number fills the Time column.
                 rowString = padString(CStr(row), spaceWidthCombo.SelectedItem)
                 For vCount = 0 To UBound(printVariables)
-                    vType = printVariables(vCount)
+                    printVar = printVariables(vCount)
                     ' Math.Round(Double, Int32) rounds halves to even: 0.125 at 2 places gives
                     ' "0.12". ToString uses the current culture's decimal separator.
-                    s = Math.Round(vType.historicData(row), decPlace).ToString()
+                    s = Math.Round(printVar.historicData(row), decPlace).ToString()
                     ' An uninitialised variable gets a single space instead of its row-0 value.
-                    If row = 0 And Not vType.initialized Then
+                    If row = 0 And Not printVar.initialized Then
                         s = " "
                     End If
                     If delimiterCombo.SelectedIndex = 3 Then
@@ -327,9 +327,9 @@ err_:
             For row = 0 To UBound(printVariables(0).historicZscores)
                 rowString = padString(CStr(row), spaceWidthCombo.SelectedItem)
                 For vCount = 0 To UBound(printVariables)
-                    vType = printVariables(vCount)
-                    s = Math.Round(vType.historicZscores(row), decPlace).ToString()
-                    If row = 0 And Not vType.initialized Then
+                    printVar = printVariables(vCount)
+                    s = Math.Round(printVar.historicZscores(row), decPlace).ToString()
+                    If row = 0 And Not printVar.initialized Then
                         s = " "
                     End If
                     If delimiterCombo.SelectedIndex = 3 Then
@@ -360,7 +360,7 @@ err_:
     End Sub
 
     Private Sub exportGraph()
-        Dim strBefore As String = ""
+        Dim pageRtf As String = ""
         With psv
             ' plotNotes is cleared here, so the next write emits only the spacing. plotGraph
             ' refills plotNotes, and those notes are written after the image.
@@ -382,15 +382,15 @@ err_:
         RichTextBox1.Paste()
         ' Wraps the RichTextBox's own complete RTF, which holds the pasted bitmap, as a nested
         ' group inside the open document.
-        strBefore = "{\rtf " & RichTextBox1.Rtf & " \par }"
-        filewriter.WriteLine(strBefore)
+        pageRtf = "{\rtf " & RichTextBox1.Rtf & " \par }"
+        filewriter.WriteLine(pageRtf)
         filewriter.WriteLine(psv.plotNotes & "\par \par \par ")
     End Sub
 
     Private Sub plotGraph()
         Dim tempString As String
-        Dim colorC, numOfVariables, c As Integer
-        Dim vType As ClassVar.variableType
+        Dim colorC, varIndex, c As Integer
+        Dim printVar As ClassVar.variableType
         On Error GoTo err_
 
         ' Cycles colour indices 1..5 over the printed variables; for example, seven variables get
@@ -404,26 +404,26 @@ err_:
 
         plotModule.drawAxis()
         tempString = ""
-        numOfVariables = psv.startPlotIndex
+        varIndex = psv.startPlotIndex
         With psv
             .numOfVariablesPlotted = 0
             .begin = True
 
-            numOfVariables = psv.startPlotIndex
+            varIndex = psv.startPlotIndex
             .numOfVariablesPlotted = 0
             ' Draws at most plotsPerPage variables, starting at startPlotIndex, onto the single
             ' bitmap. Only that one image is exported.
-            While numOfVariables <= UBound(printVariables) And .numOfVariablesPlotted < .plotsPerPage
-                vType = printVariables(numOfVariables)
-                plotModule.plotting(numOfVariables, vType)
-                tempString = vType.variableName & " " & Math.Round(vType.minValue, 4).ToString() & " TO " & _
-                  Math.Round(vType.maxValue, 4).ToString()
+            While varIndex <= UBound(printVariables) And .numOfVariablesPlotted < .plotsPerPage
+                printVar = printVariables(varIndex)
+                plotModule.plotting(varIndex, printVar)
+                tempString = printVar.variableName & " " & Math.Round(printVar.minValue, 4).ToString() & " TO " & _
+                  Math.Round(printVar.maxValue, 4).ToString()
                 With psv
-                    .plotNotes = .plotNotes & "{\b\cf" & CStr(vType.colorIndex) & " " & tempString & _
+                    .plotNotes = .plotNotes & "{\b\cf" & CStr(printVar.colorIndex) & " " & tempString & _
                          "\par }"
                     .numOfVariablesPlotted = .numOfVariablesPlotted + 1
                 End With
-                numOfVariables = numOfVariables + 1
+                varIndex = varIndex + 1
             End While
             ' Advances by the full page size even when fewer variables were left to plot.
             .totalNumPlotted = .totalNumPlotted + .plotsPerPage
@@ -454,16 +454,16 @@ err_:
             "\formshade\horzdoc\fromtext\nolnhtadjtbl\jcompress\viewkind1\viewscale100" & _
             "\dghspace120\dgvspace180\dghorigin1440\dgvorigin1800\fs18"
         Dim tNow As DateTime
-        Dim dateFormat, StrYoung As String
+        Dim dateFormat, title As String
         tNow = DateTime.Now
         dateFormat = "d/MMM/yyyy HH:mm"
-        StrYoung = "{\b\cf3\fs24 SimSim Report \fs18 }"
+        title = "{\b\cf3\fs24 SimSim Report \fs18 }"
         ' Pads the title out to 60 characters before the date. The RTF control words count toward
         ' the length: the title is 34 characters, so 26 spaces are added. If the title grew past
         ' 60, StrDup would get a negative count and the handler would return the heading built so
         ' far.
-        includeHeading = includeHeading + StrYoung + _
-                Strings.StrDup(60 - Len(StrYoung), " ") + "Date of Print:" + tNow.ToString(dateFormat) + " \par "
+        includeHeading = includeHeading + title + _
+                Strings.StrDup(60 - Len(title), " ") + "Date of Print:" + tNow.ToString(dateFormat) + " \par "
         Exit Function
 err_:
         MsgBox("ExportForm: " & Err.Description)

@@ -8,18 +8,18 @@ Module formRPNModule
         On Error GoTo err_
         Dim i As Integer
         Dim c As String
-        Dim _unary, pookAhead As Boolean
+        Dim _unary, lookAhead As Boolean
         Dim bfunc As ClassFun.functionType = Nothing
         Dim startBracket, endBracket As Integer
         Dim replaceString As String = ""
         Dim tokenExpression As New List(Of String)
         Dim bvalue As Single
-        Dim rsultSpace As Single
+        Dim result As Single
         Dim rpnQue As Stack(Of String)
         Dim evalStrings() As String
         Dim workingString As String = ""
         Dim bNegStarted As Boolean = False
-        pookAhead = False
+        lookAhead = False
         i = 1
         _unary = False
         workingString = ""
@@ -38,14 +38,14 @@ ReStart:
                             tokenExpression.Add(workingString)                      'add workingstring to result set
                             workingString = ""                                      'reset workingstring
                             tokenExpression.Add(c)
-                            pookAhead = False
+                            lookAhead = False
                         Else
                             'no characters after opening bracket
                             'not a negative number yet so can still test for negative unary minus
-                            If pookAhead Then
+                            If lookAhead Then
                                 ' first character of current data is +,- so it is still unary
                                 tokenExpression.Add(c)
-                                pookAhead = False
+                                lookAhead = False
                             Else
                                 'is not a unary min or plus but a binary plus or minus.( data such as funcA(2)-2)
                                 workingString = workingString & c
@@ -53,13 +53,13 @@ ReStart:
                         End If
                     Else
                         'not unary and c is a + or -. start of a binary + or - after data has been processed. fun1(2) -     
-                        If (c = "-" Or c = "+") And Len(workingString) = 0 And pookAhead = False Then
+                        If (c = "-" Or c = "+") And Len(workingString) = 0 And lookAhead = False Then
                             workingString = workingString & c               'no characters after opening bracket
                         Else
-                            'workingString length=0 and pookahead = true. first character of current data is +,-
-                            If Len(workingString) = 0 And pookAhead Then
+                            'workingString length=0 and lookAhead = true. first character of current data is +,-
+                            If Len(workingString) = 0 And lookAhead Then
                                 tokenExpression.Add(c)                      'must be unary
-                                pookAhead = False
+                                lookAhead = False
                             Else
                                 'everything is processed and there is something wrong. Unless this is the first iteration
                                 If Len(workingString) > 0 Then
@@ -81,16 +81,16 @@ ReStart:
                                         tokenExpression.Add(bvalue)
                                         workingString = ""                        'zero working string as it has been processed
                                         _unary = False
-                                        pookAhead = True
+                                        lookAhead = True
                                         GoTo ReStart
                                     Else
                                         tokenExpression.Add(workingString)                          'not bvalue so it must be in a,.[String].[Value]
-                                        If isUnary(workingString) = False Then pookAhead = True
+                                        If isUnary(workingString) = False Then lookAhead = True
                                         workingString = ""
                                     End If
                                 End If
                                 tokenExpression.Add(c) ' add c to tokenExpression
-                                pookAhead = False
+                                lookAhead = False
                             End If
                         End If
                     End If
@@ -108,11 +108,11 @@ ReStart:
                                 tokenExpression.Add(bvalue)
                                 workingString = ""
                                 _unary = False          'not unary
-                                pookAhead = True        'after processing SIN we can use unary minus
+                                lookAhead = True        'after processing SIN we can use unary minus
                                 GoTo ReStart
                             Else
                                 tokenExpression.Add(workingString)
-                                If isUnary(workingString) = False And c <> "," Then pookAhead = True          'if sin not processed in function but in table
+                                If isUnary(workingString) = False And c <> "," Then lookAhead = True          'if sin not processed in function but in table
                                 workingString = ""
                             End If
                         End If
@@ -123,9 +123,9 @@ ReStart:
                             ' evaluateResult it pops one value and pushes it back unchanged, so
                             ' the function arguments stay on the stack in order.
                             tokenExpression.Add("COMMA")
-                            ' With pookAhead False, a minus sign that follows is glued to the next
+                            ' With lookAhead False, a minus sign that follows is glued to the next
                             ' operand, so MAX(a,-b) yields the tokens MAX, (, a, COMMA, -b, ).
-                            pookAhead = False
+                            lookAhead = False
                         End If
                     Else
                         'process character that is not space, ( or )
@@ -147,12 +147,12 @@ ReStart:
                         tokenExpression.Add(bvalue)         'add calcuated value in stead of BOOL([3,4],6) to token stringarray
                         workingString = ""                  'end of number reset workingString
                         _unary = False                      'not a unary minus
-                        pookAhead = True                    'after processing bfunction allow for unary min in -a+cos(-2)
+                        lookAhead = True                    'after processing bfunction allow for unary min in -a+cos(-2)
                         GoTo ReStart
                     Else
                         'does not start with, contain brackets and is not a minus.. add to working string
                         tokenExpression.Add(workingString)
-                        If isUnary(workingString) = False Then pookAhead = True
+                        If isUnary(workingString) = False Then lookAhead = True
                         workingString = ""
                     End If
                 End If
@@ -172,7 +172,7 @@ ReStart:
         Dim strAttached As String
         Dim tempVar As ClassVar.variableType
         negStart = True
-        Dim indexBoolean As Integer = -1
+        Dim tableIndex As Integer = -1
         bNegStarted = False
 
         For i = 0 To tokenExpression.Count - 1
@@ -186,13 +186,13 @@ ReStart:
                 And tokenExpression(i) <> "," Then ' Unary operators are handled in the rpn funtion
                 If IsNumeric(tokenExpression(i)) Then
                 Else                                'convert aa, .aa etc.
-                    ' Test whether the token is a boolean
-                    If isTable(tokenExpression(i), indexBoolean) Then
+                    ' Test whether the token is a table
+                    If isTable(tokenExpression(i), tableIndex) Then
                         ' The lookup input is the variable inside the table's brackets, two tokens
                         ' on. The call tbl(x) becomes NEG(-value), which the rest of the formula
                         ' evaluates like any function call.
                         tempVar = findVariable(tokenExpression(i + 2))
-                        bvalue = getValueFromTable(indexBoolean, tempVar.currentValue)
+                        bvalue = getValueFromTable(tableIndex, tempVar.currentValue)
                         tokenExpression(i) = "NEG"
                         tokenExpression(i + 2) = -bvalue
                     Else
@@ -256,8 +256,8 @@ ReStart:
         ' 0. evaluateResult therefore walks the array from the upper bound down to get back the
         ' RPN order.
         evalStrings = rpnQue.ToArray
-        rsultSpace = evaluateResult(evalStrings)              ' evaluate formula
-        Return rsultSpace
+        result = evaluateResult(evalStrings)              ' evaluate formula
+        Return result
 
 ' Reached by a runtime error or by the GoTo for an unresolved name. The function then ends without
 ' Return and yields 0, so a successful run must leave through the Return above.

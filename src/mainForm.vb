@@ -205,7 +205,7 @@ err_:
         Dim isContLine As Boolean = False
         Dim lines As Integer
         Dim codeLine As String
-        Dim x1 As variableType
+        Dim tempVar As variableType
 
 
         On Error GoTo err_
@@ -349,7 +349,7 @@ err_:
 
                     yearCombo.SelectedIndex = Val(parts(1)) - 1
 
-                    variables(1).b = 3
+                    variables(1).varType = 3
 
                 Else
                     If UCase(parts(0)) = "DT" Then
@@ -368,7 +368,7 @@ err_:
                         variables(2).currentValue = variables(2).initValue
                         variables(2).previousValue = variables(2).initValue
                         psv.dt = Val(parts(1))
-                        variables(2).b = 3
+                        variables(2).varType = 3
 
                     Else
                         addVariable(3, parts(0), True, Val(parts(1)))
@@ -556,14 +556,14 @@ err_:
 
 
                     For x = 1 To UBound(tmp)
-                        x1 = findVariable(Trim(tmp(x)))
-                        If IsNothing(x1) Then
+                        tempVar = findVariable(Trim(tmp(x)))
+                        If IsNothing(tempVar) Then
                             MsgBox("Variable" & tmp(x) & " Not Defined.")
                             Exit Sub
                         End If
                         p += 1 'gives priority to Data Output positions
 
-                        x1.printable = p
+                        tempVar.printable = p
                     Next
                 Else
                     MsgBox("Invalid code in code instruction line: " & pLines(i))
@@ -592,9 +592,9 @@ err_:
                 For x = i + 1 To UBound(printVariables)
 
                     If printVariables(i).printable > printVariables(x).printable Then
-                        x1 = printVariables(i)
+                        tempVar = printVariables(i)
                         printVariables(i) = printVariables(x)
-                        printVariables(x) = x1
+                        printVariables(x) = tempVar
                     End If
                 Next
             Next
@@ -632,7 +632,7 @@ err_:
         ReDim psv.initIndices(0)
         psv.initIndices(0) = -1
         For i = 0 To UBound(variables)
-            If variables(i).b = 2 Then
+            If variables(i).varType = 2 Then
                 If psv.initIndices(0) = -1 Then
                     psv.initIndices(0) = i
                 Else
@@ -905,7 +905,7 @@ err_:
         Dim T1 As Integer
         Dim bracketPos As Integer
         Dim fx As functionType
-        Dim gp As String
+        Dim paramString As String
 
         funOK = False
         tableOK = False
@@ -939,12 +939,12 @@ err_:
                         Else
                             If isBFunction(t, fx) Then
                                 T1 = InStr(i, formula, ")")
-                                gp = Mid(formula, i + 1, T1 - i - 1)
+                                paramString = Mid(formula, i + 1, T1 - i - 1)
 
 
                                 'does nesting of functions crawling in the params list
                                 ' cases like SAMPLE(IFUN())
-                                bracketPos = InStr(1, gp, "(")
+                                bracketPos = InStr(1, paramString, "(")
                                 If bracketPos > 0 Then
                                     MsgBox("No ( brackets allowed in paramter list of build function. Nesting functions not allowed at: " _
                                            & formula)
@@ -952,7 +952,7 @@ err_:
                                 End If
                                 i = T1 + 1
                                 t = ""
-                                If Not fx.checkParameterOK(gp) Then 'fx collects the function info from 
+                                If Not fx.checkParameterOK(paramString) Then 'fx collects the function info from 
                                     Return False
                                 End If
                             Else
@@ -971,8 +971,8 @@ err_:
             Else
                 If isBFunction(t, fx) Then
                     T1 = InStr(i, formula, ")")
-                    gp = Mid(formula, i + 1, T1 - i - 1)
-                    If Not fx.checkParameterOK(gp) Then
+                    paramString = Mid(formula, i + 1, T1 - i - 1)
+                    If Not fx.checkParameterOK(paramString) Then
                         Return False
                     End If
                 End If
@@ -988,12 +988,12 @@ err_:
     Private Sub updateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles updateButton.Click
         Dim web As New Net.WebClient
         Dim x As String
-        Dim demi As Integer
+        Dim answer As Integer
 
 
         x = ""
-        demi = MsgBox("Do you want to check update (Online needed) ?  ", MsgBoxStyle.YesNo)
-        If demi = vbNo Then Exit Sub
+        answer = MsgBox("Do you want to check update (Online needed) ?  ", MsgBoxStyle.YesNo)
+        If answer = vbNo Then Exit Sub
 
         If My.Computer.Network.IsAvailable = False Then
             MsgBox("Sorry, Connection to the net needed for update.")

@@ -79,20 +79,20 @@ ErrorHandler:
     ''' <summary>
     ''' This is a second handler on the same Click event and runs after SimToolStripMenuItem_Click.
     ''' </summary>
-    Private Sub ExamAnalysisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimToolStripMenuItem.Click
+    Private Sub resetMenuItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimToolStripMenuItem.Click
         unSuppress()
         SimToolStripMenuItem.Enabled = False
     End Sub
     Private Sub ExportDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportDataToolStripMenuItem.Click
         ' ElseIf order stops indexing into Nothing. Each array needs UBound >= 2, which means at
         ' least three entries (0..2).
-        If IsNothing(printvariables) Then
+        If IsNothing(printVariables) Then
             MsgBox("No data to export")
-        ElseIf UBound(printvariables) < 2 Then
+        ElseIf UBound(printVariables) < 2 Then
             MsgBox("No data to export")
-        ElseIf IsNothing(printvariables(0).historicData) Then
+        ElseIf IsNothing(printVariables(0).historicData) Then
             MsgBox("No data to export")
-        ElseIf UBound(printvariables(0).historicData) < 2 Then
+        ElseIf UBound(printVariables(0).historicData) < 2 Then
             MsgBox("No data to export")
         Else
             unSuppress()
@@ -102,13 +102,13 @@ ErrorHandler:
         End If
     End Sub
     Private Sub ExportCurrentPlotToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportCurrentPlotToolStripMenuItem.Click
-        If IsNothing(printvariables) Then
+        If IsNothing(printVariables) Then
             MsgBox("No data to export")
-        ElseIf UBound(printvariables) < 2 Then
+        ElseIf UBound(printVariables) < 2 Then
             MsgBox("No data to export")
-        ElseIf IsNothing(printvariables(0).historicData) Then
+        ElseIf IsNothing(printVariables(0).historicData) Then
             MsgBox("No data to export")
-        ElseIf UBound(printvariables(0).historicData) < 2 Then
+        ElseIf UBound(printVariables(0).historicData) < 2 Then
             MsgBox("No data to export")
         Else
             unSuppress()
@@ -189,13 +189,13 @@ ErrorHandler:
     Private Sub UserGuideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UserGuideToolStripMenuItem.Click
         On Error GoTo ErrorHandler
 
-        Dim firstMessage As String
+        Dim guidePath As String
         ' The guide must sit next to the executable. A missing file or no PDF viewer is reported
         ' through ErrorHandler.
-        firstMessage = Application.StartupPath & "\" & "SimSim-UserGuide.pdf"
+        guidePath = Application.StartupPath & "\" & "SimSim-UserGuide.pdf"
 
         Dim pr As Process
-        pr = Process.Start(firstMessage)
+        pr = Process.Start(guidePath)
 
         Exit Sub
 ErrorHandler:

@@ -28,7 +28,7 @@ Public Class ExportTests
 
         ' Another layout into the same file asks first; No leaves the file as it was.
         export.includeInitCheck.Checked = False
-        export.inCludeCheck.Checked = False
+        export.includeCheck.Checked = False
         export.delimiterCombo.SelectedIndex = 1
         export.exportButton.PerformClick()
         Assert.Equal("File already existed. Overwrite ? ", Messages.Last)

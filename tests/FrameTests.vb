@@ -33,7 +33,7 @@ Public Class FrameTests
         sim.plotPerPageCombo.SelectedIndex = 1
         sim.simulateButton.PerformClick()
         sim.plotButton.PerformClick()
-        Screens.plotForm.penWidthCombox.SelectedItem = "3"
+        Screens.plotForm.penWidthCombo.SelectedItem = "3"
         Screens.topForm.ExportDataToolStripMenuItem.PerformClick()
         Screens.exportForm.delimiterCombo.SelectedIndex = 1
         Screens.topForm.SaveProfileToolStripMenuItem.PerformClick()

@@ -59,7 +59,7 @@ Public Class PlotTests
         Dim thin = pixelsOf(red).Count
 
         Assert.Equal({2.5, -2.5}, {SimSim.Module1.psv.upperBound, SimSim.Module1.psv.lowerBound})
-        Screens.plotForm.penWidthCombox.SelectedItem = "4"
+        Screens.plotForm.penWidthCombo.SelectedItem = "4"
         Assert.True(pixelsOf(red).Count > thin * 1.5)
     End Sub
 
