@@ -73,7 +73,7 @@ Public Class ClassReSize
                 c.Controls(i).Width = getScaled(c.Controls(i).Width)
                 c.Controls(i).Height = getScaled(c.Controls(i).Height)
                 c.Controls(i).Left = getScaled(c.Controls(i).Left)
-                c.Controls(i).Top = CInt(getScaled(c.Controls(i).Top)) + 2
+                c.Controls(i).Top = getScaled(c.Controls(i).Top) + 2
 
             Else
                 c.Controls(i).Width = CInt(originalSizes(targetIndex).subControls(index).width * currentZoomSize)
@@ -336,7 +336,7 @@ err_:
         ' 100 going from 0.9 to 1.2 gives 133.
         scaledX = x / previousZoomSize
         scaledX *= currentZoomSize
-        getScaled = CType(Int(scaledX), Integer)
+        getScaled = Int(scaledX)
 
     End Function
 
@@ -386,8 +386,6 @@ err_:
         'stores original sizes of tF form and all tF.Controls for later resizing
         'tF--Form to be resized
         Dim tempForm As Form
-        Dim formList As New List(Of Form)
-        Dim formType As Type = Type.GetType("System.Windows.Forms.Form")
         originalSizesLoaded = True
         ReDim originalSizes(0)
         originalSizes(0).width = tF.Width

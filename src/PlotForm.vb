@@ -1,7 +1,5 @@
 Public Class plotForm
 
-    Dim i As Integer
-    Dim temString As String = ""
     Dim bit As Bitmap
     Dim g As Graphics
     ''' <summary>
@@ -9,8 +7,6 @@ Public Class plotForm
     ''' </summary>
     Dim colorTexts(5) As TextBox
     Dim colorIndex As Integer
-
-    Dim rtfString As String
 
 #Region "Set Up Print"
     Public Sub setLabel(ByVal labelx As String)

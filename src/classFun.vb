@@ -198,7 +198,6 @@ err0:
             Dim stringx As String = ""
             Dim i As Integer
             Dim value As Double = 0
-            Dim foundDLEV1Variable As Boolean = False
             Dim strings() As String
 
             strings = Split(parameterString, ",")
@@ -492,9 +491,8 @@ err0:
 
             Dim i As Integer
             Dim variable1 As ClassVar.variableType
-            Dim m As Integer = 0
 
-            For i = m To UBound(strings)
+            For i = 0 To UBound(strings)
                 If Not IsNumeric(strings(i)) Then
                     variable1 = findVariable(strings(i))
 

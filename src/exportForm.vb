@@ -171,7 +171,6 @@ err_:
         End If
         chosenFile = OpenFileDialog1.FileName
         pathText.Text = IO.Path.GetDirectoryName(chosenFile)
-        dotPos = InStrRev(chosenFile, ".")  ' test file extension
         Dim Strs() As String = Split(IO.Path.GetFileName(chosenFile), "\")
         Dim fileName As String = Strs(UBound(Strs))
         ' The extension comes from the last dot of the file name only, so a dot in a folder name
@@ -230,8 +229,7 @@ err_:
         outFileName = pathText.Text & "\" & exportFN.Text & "." & Trim(extensionText.Text)
         If IO.File.Exists(outFileName) Then
             answer = MsgBox("File already existed. Overwrite ? ", MsgBoxStyle.YesNo)
-            ' 7 is the No result.
-            If answer = 7 Then
+            If answer = vbNo Then
                 Exit Sub
             End If
         End If
@@ -518,7 +516,6 @@ err_:
 
                 outputFileText.Text = OpenFileDialog1.FileName()
                 outFileName = outputFileText.Text
-                p = New System.Diagnostics.Process
                 p = System.Diagnostics.Process.Start(outFileName)
             End If
             Exit Sub
@@ -530,7 +527,6 @@ err_:
         ' The choice follows the extension box. RTF opens with its associated program (such as
         ' Word), and anything else opens in Notepad.
         If UCase(extensionText.Text) = "RTF" Then
-            p = New System.Diagnostics.Process
             p = System.Diagnostics.Process.Start(outFileName)
         Else
             p = New Process

@@ -161,7 +161,6 @@ err_:
         pathText.Text = IO.Path.GetDirectoryName(fileName)
         ' Splits at the last dot of the file-name part only, so "run.1.rtf" gives name "run.1" and
         ' extension "rtf". Dots in folder names are ignored.
-        dotPos = InStrRev(fileName, ".")
         strArray = Split(IO.Path.GetFileName(fileName), "\")
         baseFileName = strArray(UBound(strArray))
         dotPos = InStrRev(baseFileName, ".")
@@ -248,7 +247,7 @@ err_:
                 If graphCheck.Checked Then
                     rowString = rowString & "\par "
                 Else
-                    rowString = rowString & Chr(13) & Chr(10)
+                    rowString = rowString & vbCrLf
                 End If
                 filewriter.WriteLine(rowString)
             End If
@@ -264,7 +263,7 @@ err_:
                         If graphCheck.Checked Then
                             rowString = rowString & "\par "
                         Else
-                            rowString = rowString & Chr(13) & Chr(10)
+                            rowString = rowString & vbCrLf
                         End If
                     End If
                 Next
@@ -408,9 +407,6 @@ err_:
         With psv
             .numOfVariablesPlotted = 0
             .begin = True
-
-            varIndex = psv.startPlotIndex
-            .numOfVariablesPlotted = 0
             ' Draws at most plotsPerPage variables, starting at startPlotIndex, onto the single
             ' bitmap. Only that one image is exported.
             While varIndex <= UBound(printVariables) And .numOfVariablesPlotted < .plotsPerPage
@@ -418,11 +414,9 @@ err_:
                 plotModule.plotting(varIndex, printVar)
                 tempString = printVar.variableName & " " & Math.Round(printVar.minValue, 4).ToString() & " TO " & _
                   Math.Round(printVar.maxValue, 4).ToString()
-                With psv
-                    .plotNotes = .plotNotes & "{\b\cf" & CStr(printVar.colorIndex) & " " & tempString & _
-                         "\par }"
-                    .numOfVariablesPlotted = .numOfVariablesPlotted + 1
-                End With
+                .plotNotes = .plotNotes & "{\b\cf" & printVar.colorIndex & " " & tempString & _
+                     "\par }"
+                .numOfVariablesPlotted = .numOfVariablesPlotted + 1
                 varIndex = varIndex + 1
             End While
             ' Advances by the full page size even when fewer variables were left to plot.
@@ -472,7 +466,6 @@ err_:
     Private Sub readOutButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles readOutButton.Click
         Dim strResponse As Microsoft.VisualBasic.MsgBoxResult
         Dim myprocess As Process
-        Dim myProcessInfo As ProcessStartInfo
         On Error GoTo err_
 
         If Len(Trim(outFileName)) = 0 Then
@@ -487,7 +480,6 @@ err_:
                 If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return
                 outputFileText.Text = OpenFileDialog1.FileName
                 outFileName = outputFileText.Text
-                myprocess = New Process()
                 myprocess = Process.Start(outFileName)
             End If
         ElseIf Not System.IO.File.Exists(outFileName) Then
@@ -495,12 +487,10 @@ err_:
         Else
             ' RTF files open in the application associated with them through the shell.
             If UCase(extensionText.Text) = "RTF" Then
-                myprocess = New Process()
                 myprocess = Process.Start(outFileName)
             Else
                 myprocess = New Process()
-                myProcessInfo = myprocess.StartInfo
-                With myProcessInfo
+                With myprocess.StartInfo
                     .FileName = "notepad.exe"
                     .Arguments = """" & outFileName & """"
                     .CreateNoWindow = False

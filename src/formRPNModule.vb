@@ -421,23 +421,21 @@ err_:
     Private Function convertToRPN(ByVal tokenList As List(Of String)) As Stack(Of String)
         On Error GoTo err_
         Dim tokenStack, outstrings As New Stack(Of String)
-        Dim tk As String = ""
         Dim i As Integer    ' initialize empty stack
         Dim signFlag As Boolean
         For i = 0 To tokenList.Count - 1                            ' scan input expression from left to right
             Dim token = tokenList(i)
-            tk = token
 
-            If tk = "(" Then                                        ' if the scanned token is a "(", push the token
+            If token = "(" Then                                        ' if the scanned token is a "(", push the token
                 tokenStack.Push(token)
-            ElseIf Not isOperator(tk) And Not isUnary(tk) And tk <> ")" Then    ' else if the scanned token is an operand
+            ElseIf Not isOperator(token) And Not isUnary(token) And token <> ")" Then    ' else if the scanned token is an operand
                 outstrings.Push(token)                              ' output the operand
-            ElseIf isOperator(tk) Or isUnary(tk) Then ' else if the scanned token is an operator, then
+            ElseIf isOperator(token) Or isUnary(token) Then ' else if the scanned token is an operator, then
                 If tokenStack.Count = 0 Then                        'if tokenStack is empty
                     tokenStack.Push(token)
                 Else
                     If tokenStack.Peek = "(" Or _
-                    precedence(tokenStack.Peek) < precedence(tk) Then      ' if the top of the stack has lower precedence than the scanned token
+                    precedence(tokenStack.Peek) < precedence(token) Then      ' if the top of the stack has lower precedence than the scanned token
                         tokenStack.Push(token)                           ' push the scanned token
                     Else
                         signFlag = False
@@ -447,7 +445,7 @@ err_:
                             Else
                                 ' Equal precedence pops too, so every operator is
                                 ' left-associative, "^" included: 2^3^2 gives (2^3)^2 = 64.
-                                If precedence(tk) <= precedence(tokenStack.Peek()) Then
+                                If precedence(token) <= precedence(tokenStack.Peek()) Then
                                     outstrings.Push(tokenStack.Pop) ' all the operators with higher or equal precendence
                                 Else            ' than the scanned tokens are moved to the output stack
                                     ' because they can never affect the evaluation of the remaining sequence

@@ -154,8 +154,6 @@ err_:
         fullPath = OpenFileDialog1.FileName
         inFileNameText.Text = fullPath
 
-        Dim ind As Integer
-        ind = InStrRev(fullPath, "\")
         Dim ffi As New System.IO.FileInfo(fullPath)
         defaultDirectory = ffi.DirectoryName
 
@@ -315,7 +313,6 @@ err_:
 
             tmp(0) = UCase(Trim(tmp(0)))
             tmp(1) = Trim(tmp(1))
-            tmp(0) = UCase(Trim(tmp(0)))
             If tmp(0) = "CONS" Then
                 If UBound(tmp) < 1 Then
                     MsgBox("Invalid code in code instruction line: " & pLines(i))
@@ -696,7 +693,6 @@ err_:
         discretePanel.Controls.Clear()
 
         ReDim discreteChecks(UBound(psv.discreteIndices))
-        ReDim discreteChecks(UBound(psv.discreteIndices))
         selectAllCheck.Visible = False
         If psv.discreteIndices(0) > -1 Then
 
@@ -899,7 +895,6 @@ err_:
     Public Function parseFormula(ByVal formula As String) As Boolean
         Dim t As String = ""
         Dim scan As String
-        Dim codex As New List(Of String)
         Dim funOK, tableOK As Boolean
         Dim i As Integer
         Dim T1 As Integer

@@ -194,8 +194,7 @@ ErrorHandler:
         ' through ErrorHandler.
         guidePath = Application.StartupPath & "\" & "SimSim-UserGuide.pdf"
 
-        Dim pr As Process
-        pr = Process.Start(guidePath)
+        Process.Start(guidePath)
 
         Exit Sub
 ErrorHandler:
