@@ -685,7 +685,6 @@ err1:
         Public suppress As Integer = 0
         Private strings() As String
         Private string2s() As String
-        Private stringx As String
 
         Sub New(ByVal _tableName As String, ByVal _depVar As String, ByVal _tableDesc As String)
             tableName = UCase(Trim(_tableName))

@@ -464,13 +464,13 @@ err_:
     End Function
 
     Private Sub readOutButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles readOutButton.Click
-        Dim strResponse As Microsoft.VisualBasic.MsgBoxResult
+        Dim response As MsgBoxResult
         Dim myprocess As Process
         On Error GoTo err_
 
         If Len(Trim(outFileName)) = 0 Then
-            strResponse = MsgBox("No output file found. Go to export directory ? ", MsgBoxStyle.YesNo)
-            If strResponse = MsgBoxResult.Yes Then
+            response = MsgBox("No output file found. Go to export directory ? ", MsgBoxStyle.YesNo)
+            If response = MsgBoxResult.Yes Then
                 With OpenFileDialog1
                     .InitialDirectory = exportPath
                     .Multiselect = False

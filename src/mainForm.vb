@@ -895,15 +895,12 @@ err_:
     Public Function parseFormula(ByVal formula As String) As Boolean
         Dim t As String = ""
         Dim scan As String
-        Dim funOK, tableOK As Boolean
         Dim i As Integer
         Dim T1 As Integer
         Dim bracketPos As Integer
         Dim fx As functionType
         Dim paramString As String
 
-        funOK = False
-        tableOK = False
         fx = Nothing
         On Error GoTo err_
         i = 1
